@@ -1,0 +1,3 @@
+Partial Public Class frmAnotar
+
+End Class
