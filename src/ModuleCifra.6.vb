@@ -465,6 +465,55 @@ Partial Module ModuleCifra
     End Function
 
     ''' <summary>
+    ''' Remembers the clicked figure: its Tag is the index into arrCifra and indexControl its place
+    ''' in frmCifraA.Controls. The left button prepares a drag from picClickCopy, the right button
+    ''' opens the figure's menu.
+    ''' </summary>
+    Sub ApicMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        If frmCifraA.Timer1.Enabled Then Exit Sub
+
+        Dim pic As PictureBox = CType(sender, PictureBox)
+        intIndiceDaFiguraClicada = CInt(pic.Tag)
+        indexControl = frmCifraA.Controls.IndexOf(pic)
+
+        If e.Button = MouseButtons.Left Then
+            PrepararPicClickCopy(pic, e)
+            picClickCopy.Tag = arrCifra.Item(intIndiceDaFiguraClicada)
+        ElseIf e.Button = MouseButtons.Right Then
+            frmCifraA.ContextMenuPic.Show(pic, New Point(e.X, e.Y))
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Sets the drag rectangle and grab offset, and fills picClickCopy with the figure's image and
+    ''' copies of its text boxes (a control has only one parent).
+    ''' </summary>
+    Sub PrepararPicClickCopy(ByVal pic As PictureBox, ByVal e As System.Windows.Forms.MouseEventArgs)
+        Dim dragSize As Size = SystemInformation.DragSize
+        rectMouseDown = New Rectangle(New Point(e.X - dragSize.Width \ 2, e.Y - dragSize.Height \ 2), dragSize)
+        intPosInicialXDaCifra = e.X
+        intPosInicialYDaCifra = e.Y
+
+        picClickCopy.Controls.Clear()
+        picClickCopy.Size = pic.Size
+        picClickCopy.Image = pic.Image
+        For Each t As Control In pic.Controls
+            If TypeOf t Is TextBox Then
+                Dim txt As New TextBox
+                txt.Text = t.Text
+                txt.Size = t.Size
+                txt.Location = t.Location
+                txt.TextAlign = CType(t, TextBox).TextAlign
+                txt.Font = t.Font
+                txt.BorderStyle = BorderStyle.None
+                txt.ReadOnly = True
+                txt.BackColor = Color.White
+                picClickCopy.Controls.Add(txt)
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
     ''' Clicks do nothing while frmCifraA.Timer1 is running.
     ''' </summary>
     Sub ApicMouseClick(ByVal sender As Object, ByVal e As System.EventArgs)

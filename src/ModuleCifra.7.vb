@@ -384,6 +384,20 @@ Partial Module ModuleCifra
 
     End Function
     ''' <summary>
+    ''' A diagram of a search result: its Tag already holds the chord code, which goes with the
+    ''' copy into the converted window.
+    ''' </summary>
+    Sub ApicCifraPesquisadaMouseDown( _
+        ByVal sender As Object, _
+    ByVal e As System.Windows.Forms.MouseEventArgs)
+
+        If e.Button = MouseButtons.Left Then
+            Dim pic As PictureBox = CType(sender, PictureBox)
+            PrepararPicClickCopy(pic, e)
+            picClickCopy.Tag = pic.Tag
+        End If
+    End Sub
+    ''' <summary>
     ''' rectMouseDown is expected to be set on mouse down. The drag starts only once the pointer
     ''' leaves that rectangle, so a plain click does not start it.
     ''' </summary>

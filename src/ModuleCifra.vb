@@ -315,8 +315,8 @@ Partial Module ModuleCifra
             'se o arquivo Author.Dll não existir, cria ele...
             fs = New FileStream(strPath, FileMode.Create, FileAccess.Write)
             w = New StreamWriter(fs)
-            ' When the file did not exist, strNumeroSerial keeps its earlier value. Len of Nothing
-            ' is 0, so an empty first line is written.
+            ' When the file did not exist, the standard serial is written, as a later start sets it.
+            If Not fiPath.Exists Then strNumeroSerial = strSerialStandard
             strNumeroInstalacaoAuthor = strNumeroInstalacaoGuthor
             strTempDll = String.Empty
             'encripta o Serial de Autoridade...
