@@ -684,6 +684,7 @@ continua:
 								Next
 
 								pic.Select()
+								Exit Sub
 							ElseIf msp = vbCancel Then
 								'cancelar a cifra que foi dragdriped...
 								If cifraJaExistente Then

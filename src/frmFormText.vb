@@ -89,7 +89,6 @@ Public Class frmFormText
             m = MdiParent.Menu
             m.MenuItems(2).MenuItems(0).Enabled = True
             m.MenuItems(2).MenuItems(2).Enabled = True
-            m.MenuItems(2).MenuItems(4).Enabled = True
 
         End If
 

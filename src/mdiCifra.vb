@@ -130,6 +130,7 @@ Public Class mdiCifra
             textoOriginalAlterado = False
             frmTextoOriginal.Text = "Texto Original  *  nova música..."
             frmTextoOriginal.Tag = "original"
+            frmTexto.Tag = "texto"
             ' The toolbar is hidden and the window maximized only to read the full client
             ' area. The window is then restored and sized from that area.
             tStrip.Visible = False

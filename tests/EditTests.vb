@@ -1,0 +1,4 @@
+Module EditTests
+    Sub Registrar()
+    End Sub
+End Module

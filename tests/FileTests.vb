@@ -1,0 +1,4 @@
+Module FileTests
+    Sub Registrar()
+    End Sub
+End Module

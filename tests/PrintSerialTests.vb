@@ -1,0 +1,4 @@
+Module PrintSerialTests
+    Sub Registrar()
+    End Sub
+End Module
