@@ -155,14 +155,15 @@ Public Class frmCifraModeloA
 	End Sub
 
 	''' <summary>
-	''' Closing is cancelled and the form only hidden, so the same instance and its figure lists
-	''' survive for the next time it is shown. The timer is stopped first so auto-scroll does not
-	''' keep running while hidden.
+	''' The form is only hidden, so the same instance and its figure lists survive for the next time
+	''' it is shown. A modal close goes through, since a closed dialog is hidden and kept anyway and
+	''' only a finished close gives the other windows back. The timer is stopped first so auto-scroll
+	''' does not keep running while hidden.
 	''' </summary>
 	Private Sub frmCifraModeloA_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
 		Timer1.Enabled = False
 		Me.Visible = False
-		e.Cancel = True
+		e.Cancel = Not Me.Modal
 	End Sub
 
 	Private Sub mnuSalvar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSalvar.Click

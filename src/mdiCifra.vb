@@ -1086,7 +1086,8 @@ Public Class mdiCifra
                 'titulo terminou
                 Flag = True
             Else
-                'titulo continua sendo lido
+                'titulo continua sendo lido (3 espaços em branco)
+                strTempStream = strTempStream.Substring(3)
                 arrTitulo.Add(strTempStream)
                 frmTitulo.rchTexto.Text = frmTitulo.rchTexto.Text & vbCrLf & strTempStream
                 strTempStream = myStr.ReadLine
@@ -2135,6 +2136,25 @@ Public Class mdiCifra
     End Sub
     Private Sub mnuLinhas_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuLinhas.Click
         frmLinhas.ShowDialog()
+    End Sub
+    ''' <summary>
+    ''' The chosen song is copied to CGInicial.cfr in the program folder, which Load opens instead of
+    ''' the sample. Cancel changes nothing.
+    ''' </summary>
+    Private Sub mnuMusicaInicial_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuMusicaInicial.Click
+        Dim openFileDialog1 As New OpenFileDialog
+
+        openFileDialog1.Filter = "Arquivos CifraGrafica(*.cfr)|*.cfr"
+        openFileDialog1.Title = "Música Inicial..."
+        openFileDialog1.InitialDirectory = strUltimoPathUsado
+
+        If openFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            Try
+                System.IO.File.Copy(openFileDialog1.FileName, strPathApp & "\CGInicial.cfr", True)
+            Catch ex As Exception
+                MsgBox("ERRO ao Gravar o arquivo: " & vbCrLf & strPathApp & "\CGInicial.cfr" & vbCrLf & ex.Message, MsgBoxStyle.Critical, "Erro de Gravação...")
+            End Try
+        End If
     End Sub
     Private Sub mnuObterSerial_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuObterSerial.Click
         frmObterSerial.Show()

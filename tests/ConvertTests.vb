@@ -58,6 +58,7 @@ Module ConvertTests
                                               Verdade(Rotulos(Figura(3)).Contains("Cmaj13"), "the missing chord keeps its name")
                                               f.Close()
                                           End Sub)
+        Verdade(Janela.Enabled, "the main window is usable again")
         Igual(antes + 1, CInt(strCliqueConverter), "trial clicks")
         Dim guthor As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "guthor.dll")
         Igual(Hex(Asc(CStr(antes + 1))), File.ReadAllLines(guthor)(1), "click stored")
