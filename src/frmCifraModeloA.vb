@@ -897,6 +897,8 @@ temp:
 		Me.TopMost = False
 		'codigo para pesquisar no dicionario
 		frmSearchCifra.Text = "Pesquisar acorde..."
+		' Opening this modal window disabled the hidden search window too; it is in use again.
+		frmSearchCifra.Enabled = True
 		frmSearchCifra.Show()
 	End Sub
 

@@ -1988,9 +1988,10 @@ Public Class mdiCifra
         arrDesfazerLinha = frmTexto.rchTexto.Lines
         mnuDesfazerLargura.Enabled = True
 
-        ' rchTemp is a shared scratch box. It must be emptied before each rewrap, because the
-        ' output is built by appending. Every appended block starts with a line break.
-        rchTemp.Clear()
+        ' rchTemp is a shared scratch box, and Localizar points it at a text window, so a new empty
+        ' one is taken for each rewrap, whose output is built by appending. Every appended block
+        ' starts with a line break.
+        rchTemp = New RichTextBox
 
         Primeiro = True
 
