@@ -4,7 +4,7 @@
 Public Class frmSobre
 
     Private Sub frmSobre_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        lblVersao.Text = "Editor / Conversor de Músicas Cifradas" & vbCrLf & "Versão " & Application.ProductVersion
+        lblVersao.Text = "Editor / Conversor de Músicas Cifradas" & vbCrLf & "Versão " & My.Application.Info.Version.ToString
     End Sub
 
 End Class

@@ -5,7 +5,7 @@ Module PrintSerialTests
 
     Sub Registrar()
         Teste("print: the original text goes to the printer and to the preview", AddressOf ImprimirTexto)
-        Teste("print: the converted song prints page after page, Linhas com figuras 2 shortens it", AddressOf ImprimirCifra)
+        Teste("print: the converted song's page setup, preview and print page after page, Linhas com figuras 2 shortens it", AddressOf ImprimirCifra)
         Teste("serial: a wrong serial is refused and nothing is stored", AddressOf SerialErrado)
         Teste("serial: Obter Serial and Serial Atual show this installation and the warning", AddressOf SerialTelas)
         Teste("tips, terms of use, about and contact windows open on their pages", AddressOf Janelas)
@@ -68,6 +68,16 @@ Module PrintSerialTests
                                                                   frmCifraA.mnuImprimir.PerformClick()
                                                                   f.Close()
                                                               End Sub))
+        Converter("Paginas", letra, Sub(f)
+                                        Esperar(Function(g) g IsNot f, Sub(g)
+                                                                           Verdade(g.Text.Contains("Page"), "page setup: " & g.Text)
+                                                                           g.DialogResult = DialogResult.Cancel
+                                                                       End Sub)
+                                        frmCifraA.mnuConfigurar.PerformClick()
+                                        Esperar(Function(g) TypeOf g Is PrintPreviewDialog, Sub(g) g.Close())
+                                        frmCifraA.mnuVisualizar.PerformClick()
+                                        f.Close()
+                                    End Sub)
         Esperar(Function(f) TypeOf f Is frmLinhas, Sub(f)
                                                        CType(f, frmLinhas).nudLinhas.Value = 2
                                                        CType(f, frmLinhas).btnOk.PerformClick()
