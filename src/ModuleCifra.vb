@@ -90,7 +90,9 @@ Partial Module ModuleCifra
     Public frmSobreCG As New frmSobre
     Public frmPesquisarCifra As New frmPesquisar
     Public picClickCopy As New PictureBox
-    Public picMoveOverfrmCifra As New PictureBox
+    ' The drag preview is picClickCopy from the start: Mono raises DragEnter, which adds it to
+    ' frmCifraA, before the first QueryContinueDrag points it there, and a box of its own would stay.
+    Public picMoveOverfrmCifra As PictureBox = picClickCopy
     Public picClickCopyP As New PictureBox
     Public picMoveOverfrmPesquisar As New PictureBox
 

@@ -11,6 +11,9 @@ Public Class frmCifraModeloA
 		InitializeComponent()
 
 		'Add any initialization after the InitializeComponent() call
+		' No auto-scaling on the first Load: Mono's default font is not the one AutoScaleBaseSize
+		' was taken from, so the diagrams already placed by AMostrarCifraGrafica would be scaled.
+		Me.AutoScale = False
 
 	End Sub
 
@@ -836,9 +839,13 @@ temp:
 	End Sub
 
 #Region " Imprimir "
+	' The page chosen in Configurar Página, for the next preview and print.
+	Private paginaEscolhida As System.Drawing.Printing.PageSettings
+
 	Private Sub mnuImprimir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuImprimir.Click
 		Try
 			Dim frm As New frmPrint()
+			If paginaEscolhida IsNot Nothing Then frm.PrintCifra.DefaultPageSettings = paginaEscolhida
 			' This prints straight away, with no printer dialog.
 			frm.PrintCifra.Print()
 		Catch ex As Exception
@@ -851,6 +858,7 @@ temp:
 		frmCifraA.TopMost = False
 		Try
 			Dim frm As New frmPrint()
+			If paginaEscolhida IsNot Nothing Then frm.PrintCifra.DefaultPageSettings = paginaEscolhida
 			frm.PrintPreviewCifra.Document = frm.PrintCifra
 			frm.PrintPreviewCifra.ShowDialog()
 		Catch ex As Exception
@@ -863,6 +871,7 @@ temp:
 		Me.TopMost = False
 		Try
 			Dim frm As New frmPrint()
+			If paginaEscolhida IsNot Nothing Then frm.PrintCifra.DefaultPageSettings = paginaEscolhida
 
 			'' 1- para que seja usada a pagina inteira....
 			frm.PrintCifra.DefaultPageSettings.Margins.Left = 0
@@ -886,6 +895,7 @@ temp:
 			frm.PrintCifra.DefaultPageSettings.Margins.Top = 5
 			frm.PrintCifra.DefaultPageSettings.Margins.Right = 5
 			frm.PrintCifra.DefaultPageSettings.Margins.Bottom = 5
+			paginaEscolhida = frm.PrintCifra.DefaultPageSettings
 		Catch ex As Exception
 			MsgBox("Falha na configuração da impressão. O sistema reportou:" & vbCrLf & _
 			  ex.Message)

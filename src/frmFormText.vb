@@ -146,7 +146,8 @@ Public Class frmFormText
 
         iData = Clipboard.GetDataObject()
         ' Colar is enabled only while the clipboard holds text.
-        If iData.GetDataPresent(DataFormats.Text) Then
+        ' Mono returns Nothing for an empty clipboard, where Windows returns an empty data object.
+        If iData IsNot Nothing AndAlso iData.GetDataPresent(DataFormats.Text) Then
             ContextMenu1.MenuItems(1).Enabled = True
         Else
             ContextMenu1.MenuItems(1).Enabled = False
@@ -186,7 +187,7 @@ Public Class frmFormText
         iData = Clipboard.GetDataObject()
 
         ' Check to see if clipboard contains text data
-        If iData.GetDataPresent(DataFormats.Text) Then
+        If iData IsNot Nothing AndAlso iData.GetDataPresent(DataFormats.Text) Then
             ' Replaces the selection, or inserts at the caret when nothing is selected.
             rchTexto.SelectedText = iData.GetData(DataFormats.Text).ToString()
         End If

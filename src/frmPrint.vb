@@ -23,6 +23,12 @@ Public Class frmPrint
     ''' </summary>
     Private indexTextoCifra As Integer
 
+    ''' <summary>
+    ''' Scale of the page being printed to hundredths of an inch: 0.72 on a printer page, 1 in the
+    ''' preview.
+    ''' </summary>
+    Private escala As Single
+
     Public Sub New()
         MyBase.New()
 
@@ -163,9 +169,19 @@ Next_chord:
         Dim intPageUnit As Integer
         Try
             gPP = e.Graphics
+            ' On a printer page Mono places text in points whatever the page unit (images keep it)
+            ' and draws a font 4/3 of its size. In points scaled by 0.72, hundredths of an inch as
+            ' before, text and images agree and a font keeps about its size; a font height, which
+            ' leaves out the scale, is divided by it. The preview is right as it is.
+            escala = 1
+            If Not PrintCifra.PrintController.IsPreview Then
+                escala = 0.72
+                gPP.PageUnit = GraphicsUnit.Point
+                gPP.Transform = New Matrix(escala, 0, 0, escala, 0, 0)
+            End If
             ' The font height is rounded to a whole unit, and every line step uses that rounded
             ' value.
-            intLineSpace = myFont.GetHeight(gPP)
+            intLineSpace = myFont.GetHeight(gPP) / escala
             intPageUnit = gPP.PageUnit
             Dim floPX As Integer
             floPX = (gPP.MeasureString("AAAAA", myFont)).Width
@@ -276,10 +292,12 @@ Next_chord:
                         End If
                     Next
                 End If
-                ' The page ends after the first line that passes 65 line heights, so that line may
-                ' reach past the limit. indexTextoCifra already points at the next line, and the
-                ' next page resumes there.
-                intPYend = 65 * intLineSpace
+                ' The page ends after the first line that passes the chosen page's height less four
+                ' line heights (about 65 line heights on a Letter page), so that line may reach past
+                ' the limit. indexTextoCifra already points at the next line, and the next page
+                ' resumes there. The height comes from the paper, as Mono's PageBounds does not turn
+                ' with a landscape page.
+                intPYend = If(e.PageSettings.Landscape, e.PageSettings.PaperSize.Width, e.PageSettings.PaperSize.Height) - 4 * intLineSpace
                 If intPosicaoY > intPYend Then
                     e.HasMorePages = True
                     intPrintLineCounter = 0
@@ -310,7 +328,7 @@ Next_chord:
         Dim intp As Integer
         Dim myfnt As New Font("Courier New", 10, FontStyle.Regular)
         ' This measures on gPP, so it only works inside a PrintPage call.
-        intp = CType(myfnt.GetHeight(gPP), Integer)
+        intp = CType(myfnt.GetHeight(gPP) / escala, Integer)
 
         Dim intPY As Integer
         Dim intAdjustmentOne As Integer

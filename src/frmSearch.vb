@@ -33,6 +33,8 @@ Partial Public Class frmSearch
         ' Hiding before the search keeps this topmost dialog from covering the results or the
         ' message box.
         Call Me.Close()
+        ' Mono ignores Close while the modal converted window is active, so it is hidden as well.
+        Me.Hide()
 
         ' Exact match leaves the name unchanged; for "Afio", starting-with gives "Afio*" and
         ' any-position gives "*Afio*".
@@ -99,6 +101,7 @@ Partial Public Class frmSearch
 
     Private Sub btnCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancelar.Click
         Me.Close()
+        Me.Hide()
 
     End Sub
 

@@ -333,6 +333,7 @@ Partial Public Class mdiCifra
         'mnuLocalizar
         '
         Me.mnuLocalizar.Index = 11
+        Me.mnuLocalizar.Shortcut = System.Windows.Forms.Shortcut.CtrlL
         Me.mnuLocalizar.Text = "Localizar/&Substituir..."
         '
         'MenuItem8
@@ -421,7 +422,8 @@ Partial Public Class mdiCifra
         '
         Me.MenuItem1.Index = 4
         Me.MenuItem1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuLinhas, Me.MenuItem3, Me.mnuLarguraA4, Me.mnuDesfazerLargura, Me.MenuItem12, Me.mnuMusicaInicial})
-        Me.MenuItem1.Shortcut = System.Windows.Forms.Shortcut.CtrlC
+        ' No Ctrl+C here: Mono gives a shortcut to the last item registered with it, so this one
+        ' (with no handler) took Ctrl+C from Editar > Copiar, which Windows finds first.
         Me.MenuItem1.Text = "&Configurar"
         '
         'mnuLinhas

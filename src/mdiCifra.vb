@@ -350,7 +350,7 @@ Public Class mdiCifra
                 "Texto Original Modificado...")
                 If resp = MsgBoxResult.Yes Then
                     'Acção salva antes de abrir...
-                    SalvarTextoOriginal()
+                    If Not SalvarTextoOriginal() Then Exit Sub
                 ElseIf resp = MsgBoxResult.No Then
                     textoOriginalAlterado = False
                 ElseIf resp = MsgBoxResult.Cancel Then
@@ -818,8 +818,10 @@ Public Class mdiCifra
         End If
 
         Try
-            ' Only IOException is caught. Other exceptions from SaveFile reach the caller.
-            RichName.SaveFile(FilePath, RichTextBoxStreamType.PlainText)
+            ' Only IOException is caught. Other exceptions from the write reach the caller.
+            ' Written in the encoding LoadFile reads back (ArquivoTxt): Mono's SaveFile writes
+            ' PlainText as ASCII and loses every accented letter.
+            System.IO.File.WriteAllText(FilePath, RichName.Text, System.Text.Encoding.Default)
             'gravou sem problemas
         Catch IOe As System.IO.IOException
             MsgBox("ERRO ao Gravar o arquivo: " & vbCrLf & FilePath & vbCrLf & IOe.Message, MsgBoxStyle.Critical, "Erro de Gravação...")
@@ -945,7 +947,7 @@ Public Class mdiCifra
 
             If resp = MsgBoxResult.Yes Then
                 'Acção salva antes de abrir...
-                SalvarTextoOriginal()
+                If Not SalvarTextoOriginal() Then Exit Sub
 
             ElseIf resp = MsgBoxResult.No Then
                 textoOriginalAlterado = False
@@ -1408,6 +1410,8 @@ Public Class mdiCifra
     Public Sub AbreArquivoRecente(ByVal PathText As String)
         Dim Extensao As String
 
+        ' An entry that holds no file yet opens nothing.
+        If PathText = "" Then Exit Sub
         ' PathText must be at least 3 characters long for the extension to be cut.
         Extensao = PathText.Substring(PathText.Length - 3)
 
@@ -2058,12 +2062,22 @@ Public Class mdiCifra
 
         intPosicaoX = 0
         intPosicaoY = 0
+        ' On a printer page Mono places text in points whatever the page unit and draws a font 4/3
+        ' of its size. In points scaled by 0.72, hundredths of an inch as before, the lines keep
+        ' their places and a font about its size; its height, which leaves out the scale, is
+        ' divided by it. The preview is right as it is.
+        Dim escala As Single = 1
+        If Not PrintDocumentTextoOriginal.PrintController.IsPreview Then
+            escala = 0.72
+            e.Graphics.PageUnit = GraphicsUnit.Point
+            e.Graphics.Transform = New Matrix(escala, 0, 0, escala, 0, 0)
+        End If
 
         ' Print all of the text in the text box to the printer.
 
         Try
             'measure the number of chars to fit in 
-            Dim intAltura As Integer = CInt(printFont.GetHeight(e.Graphics))
+            Dim intAltura As Integer = CInt(printFont.GetHeight(e.Graphics) / escala)
             Dim intLagura As Integer = CInt(e.Graphics.MeasureString("AAAAA", printFont).Width)
 
             Dim x As Integer
@@ -2092,7 +2106,10 @@ Public Class mdiCifra
         'Invoke the Print preview nomeForm
         Try
             PrintPreviewDialogTextoOriginal.Document = PrintDocumentTextoOriginal
+            Dim controlador As PrintController = PrintDocumentTextoOriginal.PrintController
             PrintPreviewDialogTextoOriginal.ShowDialog()
+            ' Mono's preview leaves its own print controller on the document (.NET restores it).
+            PrintDocumentTextoOriginal.PrintController = controlador
         Catch excpt As Exception
             MsgBox("The printing operation failed" & vbCrLf & excpt.Message)
         End Try
@@ -2110,6 +2127,7 @@ Public Class mdiCifra
         SalvarTextoOriginal()
     End Sub
     Private Sub tstImprimir_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tstImprimir.Click
+        mnuImprimir_Click(sender, e)
     End Sub
     Private Sub tstConverter_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tstConverter.Click
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
