@@ -9,6 +9,8 @@ Module ConvertTests
     Public Const Acordes As String = "x02210xxAm|24422202F#m,Gbm|020100xxE7|xxxxxxxxCmaj13|xx0231xxDm|320003xxG|x32010xxC"
 
     Sub Registrar()
+        ' First, so that its conversion and its drag are the first ones of the process.
+        Teste("converted window, first of the process: diagrams over their columns as in the next conversion, the first drag leaves nothing behind, the search window hides", AddressOf Primeira)
         Teste("convert: each chord drawn over its lyric line at its column, a missing one kept, one trial click", AddressOf Converte)
         Teste("convert: an empty text to convert gives the message and opens nothing", AddressOf TextoVazio)
         Teste("convert in another key: E to G moves every chord three semitones, Cancel keeps the key", AddressOf AlteraOTom)
@@ -62,6 +64,63 @@ Module ConvertTests
         Igual(antes + 1, CInt(strCliqueConverter), "trial clicks")
         Dim guthor As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "guthor.dll")
         Igual(Hex(Asc(CStr(antes + 1))), File.ReadAllLines(guthor)(1), "click stored")
+    End Sub
+
+    ''' <summary>Left, top and width of every diagram of the song.</summary>
+    Function Lugares() As String
+        Dim partes As New List(Of String)
+        For i As Integer = 0 To arrCifra.Count - 1
+            partes.Add(Figura(i).Left & "," & Figura(i).Top & "," & Figura(i).Width)
+        Next
+        Return String.Join(" ", partes)
+    End Function
+
+    Sub Primeira()
+        Dim primeiros As String = ""
+        Dim proc As Diagnostics.Process = Nothing
+        Converter("Primeira", Cancao, Sub(f)
+                                          primeiros = Lugares()
+                                          For i As Integer = 0 To 6
+                                              Dim letra As String = CStr(arrTextoCifra(CInt(arrPosicaoY(i)) + 1))
+                                              For Each c As Control In f.Controls
+                                                  If TypeOf c Is TextBox AndAlso c.Text = letra Then
+                                                      Dim x As Integer = c.Left + CType(c, TextBox).GetPositionFromCharIndex(CInt(arrPosicaoX(i))).X
+                                                      Verdade(Math.Abs(Figura(i).Left - x) <= 4, "diagram " & i & " at " & Figura(i).Left & " over column " & CStr(arrPosicaoX(i)) & " at " & x)
+                                                  End If
+                                              Next
+                                              Igual(48, Figura(i).Width, "width of " & i)
+                                          Next
+                                          frmCifraA.mnuPesquisar.PerformClick()
+                                          frmSearchCifra.txtNome.Text = "G"
+                                          frmSearchCifra.rdbMesmo.Checked = True
+                                          ' The converted window keeps the keyboard focus, as under a window manager.
+                                          XdoEsperar("windowfocus " & f.Handle.ToInt64)
+                                          frmSearchCifra.btnSearch.PerformClick()
+                                          Verdade(Not frmSearchCifra.Visible, "the search window hides on Pesquisar")
+                                          frmCifraA.mnuPesquisar.PerformClick()
+                                          frmSearchCifra.btnCancelar.PerformClick()
+                                          Verdade(Not frmSearchCifra.Visible, "and on Cancelar")
+                                          XdoEsperar("windowfocus 1") ' the focus follows the pointer again
+                                          Igual("320003xxG", String.Join(" ", EditTests.Resultado("Resultado da pesquisa...")), "found")
+                                          ' C, on the third lyric line, moved to the right
+                                          proc = Arrastar(Figura(6), 200, 0)
+                                          Esperar(Function(g) g Is frmCifraA AndAlso proc.HasExited, Sub(g)
+                                                                                                        Dim figuras As Integer = 0
+                                                                                                        For Each c As Control In g.Controls
+                                                                                                            If TypeOf c Is PictureBox Then
+                                                                                                                Verdade(IsNumeric(c.Tag), "a box that is no diagram at " & c.Location.ToString)
+                                                                                                                If c.Visible Then figuras += 1
+                                                                                                            End If
+                                                                                                        Next
+                                                                                                        Igual(7, figuras, "the song's diagrams")
+                                                                                                        Igual("x32010xxC|4", arrCifra(7) & "|" & CStr(arrPosicaoY(7)), "moved")
+                                                                                                        g.Close()
+                                                                                                    End Sub)
+                                      End Sub)
+        Converter("Primeira", Cancao, Sub(f)
+                                          Igual(primeiros, Lugares(), "diagrams of the second conversion")
+                                          f.Close()
+                                      End Sub)
     End Sub
 
     Sub TextoVazio()

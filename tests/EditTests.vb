@@ -10,6 +10,8 @@ Module EditTests
         Teste("search: A and G list every chord of the root, in both windows", AddressOf Raiz)
         Teste("edit: copy, paste, cut, undo and select all in the active text window", AddressOf Editar)
         Teste("edit: find, find next, case option, replace and replace all", AddressOf Localizar)
+        Teste("edit: a right-click with nothing to paste opens the menu with Colar disabled, and Colar does nothing", AddressOf ColarVazio)
+        Teste("edit: Ctrl+C copies the selection and Ctrl+L opens Localizar on the active window, as real keys", AddressOf TeclasEditar)
         Teste("edit: the original text's right-click sends the selection to the title or the text", AddressOf EnviarSelecao)
         Teste("A4 width: chord and lyric pairs joined to 80 columns, chords over their syllables, undone once", AddressOf LarguraA4)
     End Sub
@@ -157,6 +159,36 @@ Module EditTests
         Igual("três dois dez dez", rch.Text, "replace all")
         frmTemp.btnSair.PerformClick()
         Verdade(Not frmTemp.Visible, "closed")
+    End Sub
+
+    Sub ColarVazio()
+        Clipboard.Clear()
+        frmTexto.rchTexto.Text = "Am" & vbCrLf & "letra"
+        frmTexto.Activate()
+        Dim ponto As Point = frmTexto.rchTexto.PointToScreen(New Point(40, 8))
+        XdoEsperar(String.Format("mousemove {0} {1} click 3 sleep 0.5 key Escape sleep 0.3", ponto.X, ponto.Y))
+        Verdade(Not frmTexto.mnuColar.Enabled And frmTexto.mnuSelecionar.Enabled, "the menu opened with Colar disabled")
+        frmTexto.mnuColar.PerformClick()
+        Igual("Am|letra", String.Join("|", frmTexto.rchTexto.Lines), "Colar with nothing to paste")
+    End Sub
+
+    Sub TeclasEditar()
+        Dim rch As RichTextBox = frmTitulo.rchTexto
+        rch.Text = "sol maior sol"
+        frmTitulo.Activate()
+        Dim ponto As Point = rch.PointToScreen(New Point(40, 8))
+        XdoEsperar(String.Format("mousemove {0} {1} click 1 sleep 0.3", ponto.X, ponto.Y))
+        rch.Select(0, 3)
+        Teclar("ctrl+c")
+        Igual("sol", Clipboard.GetText, "Ctrl+C")
+        Teclar("ctrl+l")
+        Verdade(frmTemp.Visible, "Ctrl+L opens Localizar")
+        Igual("sol", frmTemp.txtLocalizar.Text, "the active window's selection to find")
+        frmTemp.txtSubstituir.Text = "lá"
+        frmTemp.btnLocalizar.PerformClick()
+        frmTemp.btnSubstituirTodas.PerformClick()
+        Igual("lá maior lá", rch.Text, "replace all in that window")
+        frmTemp.btnSair.PerformClick()
     End Sub
 
     Sub EnviarSelecao()

@@ -9,11 +9,11 @@ Module FileTests
 
     Sub Registrar()
         Teste("file: a converted song saved as .cfr and opened again keeps title, lyrics, chords and places", AddressOf Cfr)
-        Teste("file: the original text saved as .txt, asked before overwriting, and opened again", AddressOf Txt)
+        Teste("file: the original text saved as .txt with its accents, asked before overwriting, and opened again", AddressOf Txt)
         Teste("file: a missing file and a .cfr cut short give their messages, the program goes on", AddressOf Incompleto)
-        Teste("file: the recent list puts the last file on top once, and an entry reopens its file", AddressOf Recentes)
+        Teste("file: the recent list puts the last file on top once, an entry reopens its file, an empty one nothing", AddressOf Recentes)
         Teste("file: Música Inicial copies the chosen song to CGInicial.cfr, Cancel changes nothing", AddressOf MusicaInicial)
-        Teste("file: Novo and closing ask to save a changed original text, Cancel keeps it", AddressOf PerguntaSalvar)
+        Teste("file: Novo, Abrir and closing ask to save a changed original text, Cancel there or in the save dialog keeps it", AddressOf PerguntaSalvar)
         Teste("file: saving a converted song is refused past 70 conversions without a serial", AddressOf SalvarLimite)
     End Sub
 
@@ -58,18 +58,22 @@ Module FileTests
 
     Sub Txt()
         File.Delete(TxtSalvo)
-        frmTextoOriginal.rchTexto.Text = "Am  E" & vbCrLf & "linha um"
+        frmTextoOriginal.rchTexto.Text = "Am  E" & vbCrLf & "canção é só, avô"
         Esperar(Function(g) g.Text = "Salvar o TextoOriginal...", Arquivo(TxtSalvo))
         Janela.mnuSalvarTexto.PerformClick()
         Confirmar()
-        Igual("Am  E|linha um", String.Join("|", File.ReadAllLines(TxtSalvo)), "saved text")
+        Igual("Am  E|canção é só, avô", String.Join("|", File.ReadAllLines(TxtSalvo)), "saved text")
+        Esperar(Function(g) g.Text = "Abrir Arquivo...", Arquivo(TxtSalvo))
+        Janela.mnuAbrir.PerformClick()
+        Confirmar()
+        Igual("Am  E|canção é só, avô", String.Join("|", frmTextoOriginal.rchTexto.Lines), "opened again with its accents")
 
         frmTextoOriginal.rchTexto.Text = "outra"
         Esperar(Function(g) g.Text = "Salvar o TextoOriginal...", Arquivo(TxtSalvo))
         Responder("O Arquivo já existe...", DialogResult.No)
         Janela.tstSalvar.PerformClick()
         Confirmar()
-        Igual("Am  E|linha um", String.Join("|", File.ReadAllLines(TxtSalvo)), "kept after No")
+        Igual("Am  E|canção é só, avô", String.Join("|", File.ReadAllLines(TxtSalvo)), "kept after No")
         Esperar(Function(g) g.Text = "Salvar o TextoOriginal...", Arquivo(TxtSalvo))
         Responder("O Arquivo já existe...", DialogResult.Yes)
         Janela.tstSalvar.PerformClick()
@@ -120,6 +124,9 @@ Module FileTests
         mdiCifra.NewArquivosRecentes.MenuItems(1).PerformClick()
         Igual("texto b", frmTextoOriginal.rchTexto.Text.Trim, "entry 2 reopens b")
         Igual("&1  " & b, mdiCifra.NewArquivosRecentes.MenuItems(0).Text, "b now on top")
+        Igual("&9  ", mdiCifra.NewArquivosRecentes.MenuItems(8).Text, "entry 9 holds no file yet")
+        mdiCifra.NewArquivosRecentes.MenuItems(8).PerformClick()
+        Igual("texto b", frmTextoOriginal.rchTexto.Text.Trim, "an empty entry opens nothing")
     End Sub
 
     Sub MusicaInicial()
@@ -143,6 +150,16 @@ Module FileTests
         Janela.tstNovo.PerformClick()
         Confirmar()
         Verdade(frmTextoOriginal.rchTexto.Text.Contains("nova"), "Cancel keeps the text")
+        Responder("Texto Original Modificado...", DialogResult.Yes)
+        Responder("Salvar o TextoOriginal...", DialogResult.Cancel)
+        Janela.tstNovo.PerformClick()
+        Confirmar()
+        Verdade(frmTextoOriginal.rchTexto.Text.Contains("nova") And textoOriginalAlterado, "Cancel in the save dialog keeps the changed text")
+        Responder("Texto Original Modificado...", DialogResult.Yes)
+        Responder("Salvar o TextoOriginal...", DialogResult.Cancel)
+        Janela.mnuAbrir.PerformClick()
+        Confirmar()
+        Verdade(frmTextoOriginal.rchTexto.Text.Contains("nova"), "and no file is opened over it")
 
         Responder("Texto Original Modificado...", DialogResult.Cancel)
         Janela.tstSair.PerformClick()

@@ -4,8 +4,8 @@ Imports System.IO
 Module PrintSerialTests
 
     Sub Registrar()
-        Teste("print: the original text goes to the printer and to the preview", AddressOf ImprimirTexto)
-        Teste("print: the converted song's page setup, preview and print page after page, Linhas com figuras 2 shortens it", AddressOf ImprimirCifra)
+        Teste("print: the original text from the toolbar and after a preview, every line on the page", AddressOf ImprimirTexto)
+        Teste("print: the converted song page after page, each lyric line under its diagrams with the page number, on a landscape page too; Linhas com figuras 2 shortens it", AddressOf ImprimirCifra)
         Teste("serial: a wrong serial is refused and nothing is stored", AddressOf SerialErrado)
         Teste("serial: Obter Serial and Serial Atual show this installation and the warning", AddressOf SerialTelas)
         Teste("tips, terms of use, about and contact windows open on their pages", AddressOf Janelas)
@@ -48,14 +48,59 @@ Module PrintSerialTests
         Return 0
     End Function
 
+    ''' <summary>The printed lines that hold text, in order.</summary>
+    Function LinhasImpressas(ByVal pdf As String) As String
+        Return String.Join("|", Array.FindAll(Rodar("pdftotext", """" & pdf & """ -").Split(ChrW(10), ChrW(12)), Function(l) l.Trim <> ""))
+    End Function
+
     Sub ImprimirTexto()
-        frmTextoOriginal.rchTexto.Text = "Texto para a impressora" & vbCrLf & "segunda linha impressa"
+        Dim linhas As New List(Of String)
+        For i As Integer = 1 To 55
+            linhas.Add("linha " & i & " do texto original")
+        Next
+        frmTextoOriginal.rchTexto.Lines = linhas.ToArray
         Converter("Impressao", ConvertTests.Cancao, Sub(f) f.Close())
-        Dim pdf As String = Imprimir(Sub() Janela.mnuImprimir.PerformClick())
-        Dim texto As String = Rodar("pdftotext", """" & pdf & """ -")
-        Verdade(texto.Contains("Texto para a impressora") And texto.Contains("segunda linha impressa"), "printed text: " & texto)
+        Igual(String.Join("|", linhas), LinhasImpressas(Imprimir(Sub() Janela.tstImprimir.PerformClick())), "toolbar Imprimir")
         Esperar(Function(f) TypeOf f Is PrintPreviewDialog, Sub(f) f.Close())
         Janela.mnuVisualizar.PerformClick()
+        Confirmar()
+        Igual(String.Join("|", linhas), LinhasImpressas(Imprimir(Sub() Janela.mnuImprimir.PerformClick())), "Imprimir Texto after the preview")
+    End Sub
+
+    ''' <summary>
+    ''' Every lyric line of the song once, Pág.N on page N, and each lyric line right under its first
+    ''' diagram: on the page at 72 dpi (a pixel a point) there is ink just above the line and at the
+    ''' diagram's top, and none in the gap above the diagram.
+    ''' </summary>
+    Sub ConferirCifra(ByVal pdf As String, ByVal linhas As Integer)
+        Dim paginas As String() = Rodar("pdftotext", """" & pdf & """ -").Split(ChrW(12))
+        For k As Integer = 1 To PrintSerialTests.Paginas(pdf)
+            Verdade(paginas(k - 1).Contains("Pág." & k), "page number on page " & k)
+        Next
+        For i As Integer = 1 To linhas
+            Igual(1, Text.RegularExpressions.Regex.Matches(String.Join("", paginas), "linha numero " & i & " da letra").Count, "lyric line " & i)
+        Next
+        Dim caixas As String() = Rodar("pdftotext", "-bbox """ & pdf & """ -").Split(New String() {"<page "}, StringSplitOptions.None)
+        Dim imagem As String = Path.Combine(Pasta, "pagina")
+        For k As Integer = 1 To caixas.Length - 1
+            Rodar("pdftoppm", String.Format("-r 72 -gray -f {0} -l {0} -singlefile ""{1}"" ""{2}""", k, pdf, imagem))
+            Dim b As Byte() = File.ReadAllBytes(imagem & ".pgm")
+            Dim campos As String() = Text.Encoding.ASCII.GetString(b, 0, 20).Split(New Char() {ChrW(10), " "c}, 5)
+            Dim largura As Integer = CInt(campos(1))
+            Dim inicio As Integer = String.Join(" ", campos, 0, 4).Length + 1
+            Dim tinta = Function(y0 As Integer, y1 As Integer) As Boolean
+                            For y As Integer = Math.Max(y0, 0) To y1
+                                For x As Integer = 0 To 30
+                                    If b(inicio + y * largura + x) < 128 Then Return True
+                                Next
+                            Next
+                            Return False
+                        End Function
+            For Each m As Text.RegularExpressions.Match In Text.RegularExpressions.Regex.Matches(caixas(k), "yMin=""([\d.]+)""[^>]*>linha<")
+                Dim y As Integer = CInt(Math.Floor(CDbl(m.Groups(1).Value)))
+                Verdade(tinta(y - 8, y - 1) And tinta(y - 45, y - 38) And Not tinta(y - 58, y - 50), "lyric line at " & y & " of page " & k & " under its diagram")
+            Next
+        Next
     End Sub
 
     Sub ImprimirCifra()
@@ -63,11 +108,13 @@ Module PrintSerialTests
         For i As Integer = 1 To 14
             letra &= "Am   C   G" & vbCrLf & "linha numero " & i & " da letra" & vbCrLf
         Next
-        Dim completo, curto As String
+        Dim completo, curto, paisagem As String
         completo = Imprimir(Sub() Converter("Paginas", letra, Sub(f)
                                                                   frmCifraA.mnuImprimir.PerformClick()
                                                                   f.Close()
                                                               End Sub))
+        Verdade(Paginas(completo) >= 2, "full diagrams take two pages or more: " & Paginas(completo))
+        ConferirCifra(completo, 14)
         Converter("Paginas", letra, Sub(f)
                                         Esperar(Function(g) g IsNot f, Sub(g)
                                                                            Verdade(g.Text.Contains("Page"), "page setup: " & g.Text)
@@ -90,11 +137,30 @@ Module PrintSerialTests
                                                                f.Close()
                                                            End Sub))
         intLinhasAimprimir = 0
-        Dim texto As String = Rodar("pdftotext", """" & completo & """ -")
-        Verdade(texto.Contains("linha numero 1 da letra") And texto.Contains("linha numero 14 da letra"), "song printed")
-        Verdade(Paginas(completo) >= 2, "full diagrams take two pages or more: " & Paginas(completo))
+        Verdade(LinhasImpressas(curto).Contains("linha numero 14 da letra"), "song printed with names only")
         Verdade(Paginas(curto) < Paginas(completo), "names only after line 2 take fewer pages")
+        paisagem = Imprimir(Sub() Converter("Paisagem", letra, Sub(f)
+                                                                   Esperar(Function(g) g IsNot f, Sub(g)
+                                                                                                      CType(Achar(g, "L&andscape"), RadioButton).Checked = True
+                                                                                                      CType(Achar(g, "OK"), Button).PerformClick()
+                                                                                                  End Sub)
+                                                                   frmCifraA.mnuConfigurar.PerformClick()
+                                                                   frmCifraA.mnuImprimir.PerformClick()
+                                                                   f.Close()
+                                                               End Sub))
+        Verdade(Rodar("pdfinfo", """" & paisagem & """").Contains("841 x 594"), "landscape pages")
+        ConferirCifra(paisagem, 14)
     End Sub
+
+    ''' <summary>The control titled texto inside pai, at any depth.</summary>
+    Function Achar(ByVal pai As Control, ByVal texto As String) As Control
+        For Each c As Control In pai.Controls
+            If c.Text = texto Then Return c
+            Dim dentro As Control = Achar(c, texto)
+            If dentro IsNot Nothing Then Return dentro
+        Next
+        Return Nothing
+    End Function
 
     Sub SerialErrado()
         Dim author As String = Path.Combine(Pasta, "author.dll")
