@@ -638,4 +638,18 @@ Partial Module ModuleCifra
 
     End Function
 
+    ''' <summary>
+    ''' On a printer page Mono places text in points whatever the page unit (images keep it) and
+    ''' draws a font 4/3 of its size. Outside a preview the page is set to points scaled by 0.72,
+    ''' hundredths of an inch as before, where text and images agree and a font keeps about its
+    ''' size. Returns that scale, 1 in a preview: a font height, which leaves out the scale, is
+    ''' divided by it.
+    ''' </summary>
+    Public Function EscalaDaPagina(ByVal documento As Printing.PrintDocument, ByVal g As Graphics) As Single
+        If documento.PrintController.IsPreview Then Return 1
+        g.PageUnit = GraphicsUnit.Point
+        g.Transform = New Drawing2D.Matrix(0.72, 0, 0, 0.72, 0, 0)
+        Return 0.72
+    End Function
+
 End Module

@@ -839,13 +839,9 @@ temp:
 	End Sub
 
 #Region " Imprimir "
-	' The page chosen in Configurar Página, for the next preview and print.
-	Private paginaEscolhida As System.Drawing.Printing.PageSettings
-
 	Private Sub mnuImprimir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuImprimir.Click
 		Try
 			Dim frm As New frmPrint()
-			If paginaEscolhida IsNot Nothing Then frm.PrintCifra.DefaultPageSettings = paginaEscolhida
 			' This prints straight away, with no printer dialog.
 			frm.PrintCifra.Print()
 		Catch ex As Exception
@@ -858,7 +854,6 @@ temp:
 		frmCifraA.TopMost = False
 		Try
 			Dim frm As New frmPrint()
-			If paginaEscolhida IsNot Nothing Then frm.PrintCifra.DefaultPageSettings = paginaEscolhida
 			frm.PrintPreviewCifra.Document = frm.PrintCifra
 			frm.PrintPreviewCifra.ShowDialog()
 		Catch ex As Exception
@@ -871,7 +866,6 @@ temp:
 		Me.TopMost = False
 		Try
 			Dim frm As New frmPrint()
-			If paginaEscolhida IsNot Nothing Then frm.PrintCifra.DefaultPageSettings = paginaEscolhida
 
 			'' 1- para que seja usada a pagina inteira....
 			frm.PrintCifra.DefaultPageSettings.Margins.Left = 0
@@ -895,7 +889,7 @@ temp:
 			frm.PrintCifra.DefaultPageSettings.Margins.Top = 5
 			frm.PrintCifra.DefaultPageSettings.Margins.Right = 5
 			frm.PrintCifra.DefaultPageSettings.Margins.Bottom = 5
-			paginaEscolhida = frm.PrintCifra.DefaultPageSettings
+			frmPrint.paginaEscolhida = frm.PrintCifra.DefaultPageSettings
 		Catch ex As Exception
 			MsgBox("Falha na configuração da impressão. O sistema reportou:" & vbCrLf & _
 			  ex.Message)

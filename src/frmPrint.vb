@@ -29,11 +29,18 @@ Public Class frmPrint
     ''' </summary>
     Private escala As Single
 
+    ''' <summary>
+    ''' The page chosen in the converted window's Configurar Página, for every later preview and
+    ''' print.
+    ''' </summary>
+    Public Shared paginaEscolhida As PageSettings
+
     Public Sub New()
         MyBase.New()
 
         'Este método es exigido por el Diseñador de Windows Forms.
         InitializeComponent()
+        If paginaEscolhida IsNot Nothing Then PrintCifra.DefaultPageSettings = paginaEscolhida
 
     End Sub
 
@@ -169,16 +176,7 @@ Next_chord:
         Dim intPageUnit As Integer
         Try
             gPP = e.Graphics
-            ' On a printer page Mono places text in points whatever the page unit (images keep it)
-            ' and draws a font 4/3 of its size. In points scaled by 0.72, hundredths of an inch as
-            ' before, text and images agree and a font keeps about its size; a font height, which
-            ' leaves out the scale, is divided by it. The preview is right as it is.
-            escala = 1
-            If Not PrintCifra.PrintController.IsPreview Then
-                escala = 0.72
-                gPP.PageUnit = GraphicsUnit.Point
-                gPP.Transform = New Matrix(escala, 0, 0, escala, 0, 0)
-            End If
+            escala = EscalaDaPagina(PrintCifra, gPP)
             ' The font height is rounded to a whole unit, and every line step uses that rounded
             ' value.
             intLineSpace = myFont.GetHeight(gPP) / escala

@@ -2062,16 +2062,7 @@ Public Class mdiCifra
 
         intPosicaoX = 0
         intPosicaoY = 0
-        ' On a printer page Mono places text in points whatever the page unit and draws a font 4/3
-        ' of its size. In points scaled by 0.72, hundredths of an inch as before, the lines keep
-        ' their places and a font about its size; its height, which leaves out the scale, is
-        ' divided by it. The preview is right as it is.
-        Dim escala As Single = 1
-        If Not PrintDocumentTextoOriginal.PrintController.IsPreview Then
-            escala = 0.72
-            e.Graphics.PageUnit = GraphicsUnit.Point
-            e.Graphics.Transform = New Matrix(escala, 0, 0, escala, 0, 0)
-        End If
+        Dim escala As Single = EscalaDaPagina(PrintDocumentTextoOriginal, e.Graphics)
 
         ' Print all of the text in the text box to the printer.
 

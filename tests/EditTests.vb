@@ -198,8 +198,7 @@ Module EditTests
         frmTextoOriginal.Activate()
         frmTextoOriginal.rchTexto.Select(4, 5)
         Dim ponto As Point = frmTextoOriginal.rchTexto.PointToScreen(New Point(40, 8))
-        Xdo(String.Format("mousemove {0} {1} click 3 sleep 0.5 key Escape sleep 0.3", ponto.X, ponto.Y)).WaitForExit()
-        Application.DoEvents()
+        XdoEsperar(String.Format("mousemove {0} {1} click 3 sleep 0.5 key Escape sleep 0.3", ponto.X, ponto.Y))
         Verdade(frmTextoOriginal.mnuColarTitulo.Enabled And frmTextoOriginal.mnuColarTexto.Enabled, "send items enabled in the original text")
         frmTextoOriginal.rchTexto.Select(4, 5)
         Dim alterado As Boolean = textoOriginalAlterado

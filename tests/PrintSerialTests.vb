@@ -73,16 +73,14 @@ Module PrintSerialTests
     ''' diagram's top, and none in the gap above the diagram.
     ''' </summary>
     Sub ConferirCifra(ByVal pdf As String, ByVal linhas As Integer)
-        Dim paginas As String() = Rodar("pdftotext", """" & pdf & """ -").Split(ChrW(12))
-        For k As Integer = 1 To PrintSerialTests.Paginas(pdf)
-            Verdade(paginas(k - 1).Contains("Pág." & k), "page number on page " & k)
-        Next
+        Dim textos As String() = Rodar("pdftotext", """" & pdf & """ -").Split(ChrW(12))
         For i As Integer = 1 To linhas
-            Igual(1, Text.RegularExpressions.Regex.Matches(String.Join("", paginas), "linha numero " & i & " da letra").Count, "lyric line " & i)
+            Igual(1, Text.RegularExpressions.Regex.Matches(String.Join("", textos), "linha numero " & i & " da letra").Count, "lyric line " & i)
         Next
         Dim caixas As String() = Rodar("pdftotext", "-bbox """ & pdf & """ -").Split(New String() {"<page "}, StringSplitOptions.None)
         Dim imagem As String = Path.Combine(Pasta, "pagina")
         For k As Integer = 1 To caixas.Length - 1
+            Verdade(textos(k - 1).Contains("Pág." & k), "page number on page " & k)
             Rodar("pdftoppm", String.Format("-r 72 -gray -f {0} -l {0} -singlefile ""{1}"" ""{2}""", k, pdf, imagem))
             Dim b As Byte() = File.ReadAllBytes(imagem & ".pgm")
             Dim campos As String() = Text.Encoding.ASCII.GetString(b, 0, 20).Split(New Char() {ChrW(10), " "c}, 5)
