@@ -389,7 +389,7 @@ SaiSemCriar:
 
 VaiLendo:
 
-                Do While (objReader.Peek <> -1)
+                Do While linha IsNot Nothing
                     ' A line shorter than 14 characters ends the scan. Columns 1 to 10 hold a
                     ' marker, and the name to check starts at column 14.
                     If Len(linha) < 14 Then
@@ -857,8 +857,8 @@ fim:
 
 
         ' Flat roots are already sharps by now, so "Bb5" arrives as "As5" and is not read as a
-        ' flat fifth.
-        fPointerCifra = InStr(1, Traco, "b5")
+        ' flat fifth. The match is case-sensitive, so the root of "B5" is not read as one either.
+        fPointerCifra = InStr(1, Traco, "b5", CompareMethod.Binary)
 
         If fPointerCifra = 0 Then
 
@@ -898,8 +898,9 @@ fim:
 
         End If
 
-        ' Searching from position 2 skips a "#" in first place. Example: "Cm_#5" becomes "Cm5+".
-        fPointerCifra = InStr(2, Traco, "#5")
+        ' Searching from position 3 skips the "#" of a sharp root, so "C#5" stays a power chord.
+        ' The same holds for "#7", "#9" and "#11" below. Example: "Cm_#5" becomes "Cm5+".
+        fPointerCifra = InStr(3, Traco, "#5")
 
         If fPointerCifra <> 0 Then
 
@@ -928,7 +929,7 @@ fim:
 
         End If
 
-        fPointerCifra = InStr(1, Traco, "#7")
+        fPointerCifra = InStr(3, Traco, "#7")
 
         If fPointerCifra <> 0 Then
 
@@ -948,7 +949,7 @@ fim:
 
         End If
 
-        fPointerCifra = InStr(1, Traco, "#9")
+        fPointerCifra = InStr(3, Traco, "#9")
 
         If fPointerCifra <> 0 Then
 
@@ -969,7 +970,7 @@ fim:
 
         End If
 
-        fPointerCifra = InStr(1, Traco, "#11")
+        fPointerCifra = InStr(3, Traco, "#11")
 
         If fPointerCifra <> 0 Then
 

@@ -166,7 +166,7 @@ Partial Module ModuleCifra
 
 
                 strLinha = ReadArquivoCriadoCompatibilidade.ReadLine
-                Do Until ReadArquivoCriadoCompatibilidade.Peek = -1
+                Do Until strLinha Is Nothing
                     ' A line shorter than 14 characters cannot hold a name in column 14, so the
                     ' search ends there.
                     If Len(strLinha) < 14 Then Exit Do

@@ -11,10 +11,11 @@ Partial Module ModuleCifra
     Public Function AMontarCifra(ByVal strCifraCodificada As String) As PictureBox
 
 
-        ' Each call replaces bmpCifra and gCifra. The form preview and the returned box both show
-        ' this same bitmap.
+        ' Each call replaces bmpCifra and gCifra, and releases the previous gCifra. The form
+        ' preview and the returned box both show this same bitmap.
         bmpCifra = New Bitmap(46, 64, Imaging.PixelFormat.Format32bppArgb)
         frmCifra.picCifra.Image = bmpCifra
+        If gCifra IsNot Nothing Then gCifra.Dispose()
         gCifra = Graphics.FromImage(bmpCifra)
         gCifra.Clear(Color.White)
 
@@ -28,9 +29,10 @@ Partial Module ModuleCifra
         Dim txtDedilhado As String
 
 
+        ' Mid gives "" past the end, so a code shorter than 8 characters is a bad code too.
         intPosicao = 0
         Do Until intPosicao > 5
-            strCaractere = strCifraCodificada.Substring(intPosicao, 1)
+            strCaractere = Mid(strCifraCodificada, intPosicao + 1, 1)
 
             Select Case strCaractere
                 ' Option Compare Text makes these cases ignore case, so "X" is accepted like "x".
@@ -59,7 +61,7 @@ Partial Module ModuleCifra
 
         intPosicao = 6
         Do Until intPosicao > 6
-            strCaractere = strCifraCodificada.Substring(intPosicao, 1)
+            strCaractere = Mid(strCifraCodificada, intPosicao + 1, 1)
             Select Case strCaractere
                 Case "x"
                     strPestana = "x"
@@ -86,7 +88,7 @@ Partial Module ModuleCifra
 
         intPosicao = 7
         Do Until intPosicao > 7
-            strCaractere = strCifraCodificada.Substring(intPosicao, 1)
+            strCaractere = Mid(strCifraCodificada, intPosicao + 1, 1)
             Select Case strCaractere
                 Case "x", "0", "1", "2", "3", "4", "5", "6"
 
@@ -100,6 +102,7 @@ Partial Module ModuleCifra
                             Return cifraMultiple
                         End If
                     End If
+                    strPestana = "x"
                     strCifraCodificada = "xxxxxxxx" & Trim(strCifraCodificada)
             End Select
 
@@ -263,12 +266,13 @@ Partial Module ModuleCifra
         ' preview blank.
         bmpCifra = New Bitmap(46, 64, Imaging.PixelFormat.Format32bppArgb)
         frmCifra.picCifra.Image = bmpCifra
+        If gCifra IsNot Nothing Then gCifra.Dispose()
         gCifra = Graphics.FromImage(bmpCifra)
         gCifra.Clear(Color.White)
 
         intPosicao = 0
         Do Until intPosicao > 5
-            strCaractere = strArrCifra.Substring(intPosicao, 1)
+            strCaractere = Mid(strArrCifra, intPosicao + 1, 1)
 
             Select Case strCaractere
 
@@ -287,7 +291,7 @@ Partial Module ModuleCifra
 
         intPosicao = 6
         Do Until intPosicao > 6
-            strCaractere = strArrCifra.Substring(intPosicao, 1)
+            strCaractere = Mid(strArrCifra, intPosicao + 1, 1)
             Select Case strCaractere
                 Case "x"
                     strPestana = "x"
@@ -305,7 +309,7 @@ Partial Module ModuleCifra
 
         intPosicao = 7
         Do Until intPosicao > 7
-            strCaractere = strArrCifra.Substring(intPosicao, 1)
+            strCaractere = Mid(strArrCifra, intPosicao + 1, 1)
             Select Case strCaractere
                 Case "x", "0", "1", "2", "3", "4", "5", "6"
 

@@ -75,6 +75,8 @@ Partial Module ModuleCifra
 
         ' Draw the path to the screen.
         gCifra.DrawPath(Pens.Red, myPath)
+        myPath.Dispose()
+        fontFamilyToUse.Dispose()
 
     End Sub
 
@@ -160,6 +162,7 @@ Partial Module ModuleCifra
                     Exit For
             End Select
         Next
+        blackBrush.Dispose()
     End Sub
 
     Sub DrawDedilhado(ByVal strCorda As String)
@@ -302,7 +305,7 @@ Partial Module ModuleCifra
 
         End If
         ' The escapes are removed so each variant function gets the plain name. They are added
-        ' back before every lookup.
+        ' back before every lookup, and removed again after a lookup that finds nothing.
         strProcessando = strProcessando.Replace("[-]", "-")
         strProcessando = strProcessando.Replace("[#]", "#")
 
@@ -319,6 +322,8 @@ Partial Module ModuleCifra
             If strAchei <> "" Then
                 Return strAchei
             End If
+            strProcessando = strProcessando.Replace("[-]", "-")
+            strProcessando = strProcessando.Replace("[#]", "#")
         End If
 
         strNovo = AVerificarParenteses(strProcessando)
@@ -332,6 +337,8 @@ Partial Module ModuleCifra
             If strAchei <> "" Then
                 Return strAchei
             End If
+            strProcessando = strProcessando.Replace("[-]", "-")
+            strProcessando = strProcessando.Replace("[#]", "#")
         End If
 
         strNovo = AVerificarParenteses2(strProcessando)
@@ -384,7 +391,8 @@ Partial Module ModuleCifra
         ' last entry, or as the first entry. The earliest array entry wins.
         For d = arrCifraCodificada.GetLowerBound(0) To arrCifraCodificada.GetUpperBound(0)
             strCifra = CStr(arrCifraCodificada.GetValue(d))
-            ' Every entry must be at least 8 characters long. Blank entries are not skipped here.
+            ' Blank and short entries hold no name and are skipped.
+            If Len(strCifra) < 8 Then Continue For
             strNome = strCifra.Substring(8, strCifra.Length - 8)
 
             If strNome Like "*," & strProcessando & ",*" Then
@@ -413,6 +421,7 @@ Partial Module ModuleCifra
 
         For d = arrCifraCodificada.GetLowerBound(0) To arrCifraCodificada.GetUpperBound(0)
             strCifra = CStr(arrCifraCodificada.GetValue(d))
+            If Len(strCifra) < 8 Then Continue For
             strNome = strCifra.Substring(8, strCifra.Length - 8)
             blnInversao = False
 
@@ -443,6 +452,7 @@ Partial Module ModuleCifra
         Dim c As Integer
         For c = arrCifraCodificada.GetLowerBound(0) To arrCifraCodificada.GetUpperBound(0)
             strCifra = CStr(arrCifraCodificada.GetValue(c))
+            If Len(strCifra) < 8 Then Continue For
             strNome = strCifra.Substring(8, strCifra.Length - 8)
             blnInversao = False
 
@@ -625,9 +635,8 @@ Partial Module ModuleCifra
         For d = arrCifraCodificada.GetLowerBound(0) To arrCifraCodificada.GetUpperBound(0)
 
             strCifra = CStr(arrCifraCodificada.GetValue(d))
-            ' Blank entries are skipped so Substring(8) is not called on them. Other entries still
-            ' need at least 8 characters.
-            If Trim(strCifra) = "" Then
+            ' Blank and short entries are skipped so Substring(8) is not called on them.
+            If Len(strCifra) < 8 Then
                 Continue For
             End If
 

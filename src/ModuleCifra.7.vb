@@ -101,12 +101,13 @@ Partial Module ModuleCifra
             Try
 
                 ' The first line is read before the loop, and each pass of the loop reads the next
-                ' line at its end.
+                ' line at its end. The last line is tested too: the loop goes on while a line read
+                ' is left, and Trim turns the end of the file into "".
                 strLineR = mybasestream.ReadLine()
                 strLineR = Trim(strLineR)
 
                 'Rastreia todo o arquivo
-                While mybasestream.Peek <> -1
+                While mybasestream.Peek <> -1 Or strLineR <> ""
                     'Verifica se é Linha
                     If Len(strLineR) < 9 Then
                     Else
@@ -168,9 +169,9 @@ Partial Module ModuleCifra
         'Rastreia todo o array resgatado da memória de cifras
         For intI = arrCifraCodificada.GetLowerBound(0) To _
                 arrCifraCodificada.GetUpperBound(0)
-            ' Every element of arrCifraCodificada must be at least 8 characters long, or Substring
-            ' throws.
+            ' Blank and short entries hold no name and are skipped.
             strLineR = arrCifraCodificada.GetValue(intI)
+            If Len(strLineR) < 8 Then Continue For
             strRetorno = strLineR.Substring(8, strLineR.Length - 8)
             If strRetorno Like "*," & strNome & ",*" Then
                 arrRetorno.Add(strLineR)
@@ -205,6 +206,7 @@ Partial Module ModuleCifra
             ' Entries matched by name are added directly. Only entries not matched by name are
             ' tested for a similar code, so none is added twice from the array.
             strRetorno = arrCifraCodificada.GetValue(intI)
+            If Len(strRetorno) < 8 Then Continue For
             strCod = strRetorno.Substring(8, strRetorno.Length - 8)
             strCodCifra = strRetorno.Substring(0, 8)
             blnTem = False
@@ -254,8 +256,8 @@ Partial Module ModuleCifra
                 strLineR = mybasestream.ReadLine()
                 strLineR = Trim(strLineR)
 
-                'Rastreia todo o arquivo
-                While mybasestream.Peek <> -1
+                'Rastreia todo o arquivo, até a última linha lida
+                While mybasestream.Peek <> -1 Or strLineR <> ""
                     'Verifica se é Linha
                     If Len(strLineR) < 9 Then
                     Else

@@ -385,7 +385,7 @@ Partial Module ModuleCifra
         Dim os As String = System.Windows.Forms.Application.StartupPath
         Dim fiPath As New FileInfo(os & "\" & "CGChords.txt")
         If fiPath.Exists = False Then
-            MsgBox("Erro no arquivo de cifras...", MsgBoxStyle.Information, "Arquivo que armazena os códigos da cifras: CGChords.txt, parece inexistente ou corrompido. Veja em Ajuda/Sobre cifras informações sobre este arquivo.")
+            MsgBox("Arquivo que armazena os códigos da cifras: CGChords.txt, parece inexistente ou corrompido. Veja em Ajuda/Sobre cifras informações sobre este arquivo.", MsgBoxStyle.Information, "Erro no arquivo de cifras...")
             Exit Sub
         End If
         Dim srReader As StreamReader
@@ -404,7 +404,7 @@ Partial Module ModuleCifra
                 arraux.Add(line)
             End While
         Catch ex As Exception
-            MsgBox("Erro no arquivo de cifras...", MsgBoxStyle.Information, "Arquivo que armazena os códigos da cifras: CGChords.txt, está com erro.")
+            MsgBox("Arquivo que armazena os códigos da cifras: CGChords.txt, está com erro.", MsgBoxStyle.Information, "Erro no arquivo de cifras...")
         Finally
             srReader.Close()
         End Try

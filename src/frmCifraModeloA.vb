@@ -58,6 +58,7 @@ Public Class frmCifraModeloA
 		'procura primeiro nas preferencias...
 		For i = arrCifraCodificada.GetLowerBound(0) To arrCifraCodificada.GetUpperBound(0)
 			Dim cifra As String = arrCifraCodificada.GetValue(i)
+			If Len(cifra) < 8 Then Continue For
 			Dim acordeL As String = cifra.Substring(8, cifra.Length - 8)
 			Dim codigo As String = cifra.Substring(0, 8)
 			cifraEncontrada = False
@@ -97,6 +98,7 @@ Public Class frmCifraModeloA
 			If arrSemelhante.Count = 0 Then
 				MsgBox("Não há cifras semelhantes." & vbCrLf & _
 				   "Tente usar o menu PESQUISAR CIFRA, escolhendo um acorde.", MsgBoxStyle.Information, "Cifras semelhantes...")
+				Exit Sub
 			Else
 				'passa para a rotina genérica...
 				AMostrarCifrasPesquisadas(arrSemelhante, "Cifras semelhantes")
@@ -111,7 +113,8 @@ Public Class frmCifraModeloA
 				cifraEncontrada = False
 				strFinal = objReader.ReadLine
 				strFinal = Trim(strFinal)
-				While objReader.Peek <> -1
+				' The last line is compared too: Trim turns the end of the file into "".
+				While objReader.Peek <> -1 Or strFinal <> ""
 					' Lines under 9 characters are skipped, since they have no name after the
 					' 8-character code.
 					If Len(strFinal) < 9 Then
@@ -314,8 +317,8 @@ continua:
 						& ex.Message, MsgBoxStyle.Critical, "ERRO DE GRAVAÇÃO...")
 					Return False
 				Finally
-					FILE_NAME.Close()
 					objWriter.Close()
+					FILE_NAME.Close()
 				End Try
 
 			Catch ex As Exception
@@ -658,6 +661,8 @@ continua:
 												End If
 											Next
 											picNew.BackColor = pic.BackColor
+											' The new figure keeps the index of the one it replaces.
+											picNew.Tag = pc.Tag
 
 
 											arrCifra.Item(indiceTag) = chord

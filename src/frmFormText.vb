@@ -55,9 +55,9 @@ Public Class frmFormText
 
         t = rchTexto.Text
 
-        ' Checks the active MDI child, not this form, so the commands enabled depend on which
-        ' child is active. Requires an MDI parent with an active child.
-        x = MdiParent.ActiveMdiChild
+        ' The window whose text changed decides which commands are enabled, whichever child is
+        ' active. Requires an MDI parent.
+        x = Me
 
         If x.Tag Is "original" Then
 

@@ -65,7 +65,7 @@ Public Class frmPesquisar
             intPosX += intCifraH
             ctrFigura = ctrFigura + 1
 
-            If ctrFigura > intNumH Then
+            If ctrFigura >= intNumH Then
                 ctrFigura = 0
                 intPosX = 0
                 intPosY += intCifraV
@@ -91,8 +91,8 @@ Public Class frmPesquisar
         Me.Controls.Clear() 'Eliminar todos os controls
         intPosX = 0 : intPosY = 0
         frmPesquisarCifra.AutoScroll = True
-        ' Plain division rounds here, so 292 / 45 = 6.49 gives 6.
-        intNumH = CInt(Me.ClientSize.Width / picModelo.Width)
+        ' Whole pictures per row, at least one: 292 \ 45 = 6, and a narrow window still gets one.
+        intNumH = Math.Max(1, Me.ClientSize.Width \ picModelo.Width)
         intCifraH = picModelo.Width : intCifraV = picModelo.Height
         picModelo.Visible = False
 

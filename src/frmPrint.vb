@@ -306,13 +306,15 @@ Next_chord:
             MsgBox("Falha na impressora! O sistema reportou:" & vbCrLf & ex.Message)
         End Try
         ' When every line is printed, this overrides a True set above, so a song that fills its
-        ' last page exactly gets no blank extra page. The page number and line count are reset for
-        ' the next job.
+        ' last page exactly gets no blank extra page. The page number, line count and next line
+        ' are reset, and the brush made anew, for the next job (a print from the preview).
         If indexTextoCifra > arrTextoCifra.Count - 1 Then
             e.HasMorePages = False
             pagNumero = 0
             countPrintLines = 0
+            indexTextoCifra = 0
             myBrush.Dispose()
+            myBrush = New SolidBrush(Color.Black)
         Else
 
         End If
@@ -327,6 +329,7 @@ Next_chord:
         Dim myfnt As New Font("Courier New", 10, FontStyle.Regular)
         ' This measures on gPP, so it only works inside a PrintPage call.
         intp = CType(myfnt.GetHeight(gPP) / escala, Integer)
+        myfnt.Dispose()
 
         Dim intPY As Integer
         Dim intAdjustmentOne As Integer
@@ -363,6 +366,7 @@ Next_chord:
             strX = "A".PadRight(CType(strLetras, Integer), CType("A", Char))
             intPX = gPP.MeasureString(strX, myfnt).Width
         End If
+        myfnt.Dispose()
         Return intPX
     End Function
 
@@ -374,6 +378,9 @@ Next_chord:
     Public Sub MontarCifraPrint(ByVal strArrCifra As String)
         ' Both the diagram and the name-only bitmap are rebuilt on each call, and DrawNome writes
         ' the name into both.
+        ' The previous Graphics are released; the previous diagram may still be on screen.
+        If gCifra IsNot Nothing Then gCifra.Dispose()
+        If gNomeCifra IsNot Nothing Then gNomeCifra.Dispose()
         bmpCifra = New Bitmap(46, 64, Imaging.PixelFormat.Format32bppArgb)
         gCifra = Graphics.FromImage(bmpCifra)
         gCifra.Clear(Color.White)
@@ -426,6 +433,7 @@ Next_chord:
 
         PenPreto.Dispose()
         escPreto.Dispose()
+        fntNum.Dispose()
     End Sub
 
     ''' <summary>
@@ -498,6 +506,9 @@ Next_chord:
                 strNumerador = "x"
         End Select
         escPreto.Dispose()
+        fntNum.Dispose()
+        fntNum2.Dispose()
+        fntNum3.Dispose()
     End Sub
 
     Public Sub DrawNome(ByVal strArrCifra As String)
@@ -536,6 +547,9 @@ Next_chord:
         tpNome.Font = ModuleCifra.frmCifra.lblN.Font
         tpNome.Visible = True
         tpNome.BringToFront()
+        fntNome.Dispose()
+        fntNome2.Dispose()
+        escPreto.Dispose()
     End Sub
 
     ''' <summary>
@@ -543,6 +557,7 @@ Next_chord:
     ''' "x32010x0C", whose name is "C".
     ''' </summary>
     Public Sub MontarNomeCifraPrint(ByVal strArrCifra As String)
+        If gNomeCifra IsNot Nothing Then gNomeCifra.Dispose()
         bmpNomeCifra = New Bitmap(46, 10, Imaging.PixelFormat.Format32bppArgb)
         gNomeCifra = Graphics.FromImage(bmpNomeCifra)
         gNomeCifra.Clear(Color.White)
@@ -570,5 +585,6 @@ Next_chord:
 
         PenPreto.Dispose()
         escPreto.Dispose()
+        fntNum.Dispose()
     End Sub
 End Class

@@ -197,7 +197,6 @@ Partial Public Class mdiCifra
         '
         Me.mnuArquivo.Index = 0
         Me.mnuArquivo.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuNovo, Me.mnuAbrir, Me.mnuAbrirMulti, Me.MenuItem4, Me.mnuSalvarTexto, Me.MenuItem9, Me.mnuVisualizar, Me.mnuImprimir, Me.MenuItem11, Me.MenuItem16, Me.mnuSair})
-        Me.mnuArquivo.Shortcut = System.Windows.Forms.Shortcut.CtrlA
         Me.mnuArquivo.Text = "&Arquivo"
         '
         'mnuNovo

@@ -860,12 +860,12 @@ Public Class mdiCifra
                     If retornoSalvarRichToFile Then
                         textoOriginalAlterado = False
 
-                        ' The file is already written at this point. The recent list is
-                        ' updated only if CifraGrafica.ult can be read or created.
+                        ' The file is already written at this point, so the save succeeded. The
+                        ' recent list is updated only if CifraGrafica.ult can be read or created.
                         UltimoCriado = LerCriarCGUlt()
                         If UltimoCriado Then
                         Else
-                            Exit Function
+                            Return True
                         End If
 
                         'Acrescenta o path acima...
@@ -1172,8 +1172,8 @@ Public Class mdiCifra
                 strTempStream = myStr.ReadLine
                 ' Each "fig" is followed by three lines: local, left and top. Each has its key
                 ' in characters 7 to 11 (0-based) and its value from index 15 on. A shorter
-                ' line makes Substring throw.
-                strTemp = strTempStream.Substring(7, 5)
+                ' line gives a shorter key, and the file is reported incomplete.
+                strTemp = Mid(strTempStream, 8, 5)
 
                 If myStr.Peek = -1 Or Not Trim(strTemp) = "local" Then
                     'arquivo terminou inesperadamente
@@ -1188,7 +1188,7 @@ Public Class mdiCifra
                 arrCifraOriginal.Add(Trim(strTempStream))
 
                 strTempStream = myStr.ReadLine
-                strTemp = strTempStream.Substring(7, 5)
+                strTemp = Mid(strTempStream, 8, 5)
 
                 If myStr.Peek = -1 Or Not Trim(strTemp) = "left" Then
                     'arquivo terminou inesperadamente
@@ -1202,7 +1202,7 @@ Public Class mdiCifra
                 arrPosicaoX.Add(Trim(strTempStream))
 
                 strTempStream = myStr.ReadLine
-                strTemp = strTempStream.Substring(7, 5)
+                strTemp = Mid(strTempStream, 8, 5)
 
                 If myStr.Peek = -1 Or Not Trim(strTemp) = "top" Then
                     'arquivo terminou inesperadamente
@@ -1265,7 +1265,7 @@ Public Class mdiCifra
         Dim localizador, strLinha As String
         ' The first lyric line is used to find where the chord text begins inside the original
         ' text.
-        localizador = arrTextoCifra(1).ToString
+        If arrTextoCifra.Count > 1 Then localizador = arrTextoCifra(1).ToString
         Dim transporte As Boolean = False
         Dim contador As Integer
 
@@ -1273,7 +1273,7 @@ Public Class mdiCifra
 
             strLinha = arrTextoOriginal(contador).ToString
 
-            If Trim(strLinha) = Trim(localizador) Then
+            If localizador IsNot Nothing AndAlso Trim(strLinha) = Trim(localizador) Then
 
                 transporte = True
                 Exit For
@@ -1284,9 +1284,9 @@ Public Class mdiCifra
 
         If transporte Then
             ' Starts one line before the match, so the chord line above the first lyric is
-            ' also copied. Blank lines are dropped. If no line matches, the convert window
-            ' stays empty.
-            For x As Integer = contador - 1 To arrTextoOriginal.Count - 1
+            ' also copied, or at the first line when the lyric is first. Blank lines are
+            ' dropped. If no line matches, or there is no lyric, the convert window stays empty.
+            For x As Integer = Math.Max(contador - 1, 0) To arrTextoOriginal.Count - 1
 
                 strLinha = arrTextoOriginal(x).ToString
 
@@ -1769,7 +1769,8 @@ Public Class mdiCifra
         arrDesfazerLinha = frmTexto.rchTexto.Lines
         mnuDesfazerLargura.Enabled = True
 
-        rchTemp.Clear()
+        ' A new empty scratch box, as in mnuLarguraA4_Click: Localizar may point rchTemp at a text window.
+        rchTemp = New RichTextBox
 
         ' Non-blank lines are taken in pairs: first the chord line, then the lyric. Blank
         ' lines do not change the pairing.
@@ -1808,7 +1809,11 @@ Public Class mdiCifra
     Private Sub AddLinhaInteiraAoTextoAConverter(ByVal strLinhaCifra As String, ByVal strLinhaTexto As String, ByVal finalTexto As Boolean)
         Dim strLinhaCufra, strLinhaTsexto As String, comprimento, comprimentoText As Integer
 
-        If Trim(strLinhaCifra) = "" And Trim(strLinhaTexto) = "" Then Exit Sub
+        ' An empty pair adds nothing. On the closing call it still outputs what was collected.
+        If Trim(strLinhaCifra) = "" And Trim(strLinhaTexto) = "" Then
+            If finalTexto And Not strCifraAcumulada = "" Then GoTo Finalizar
+            Exit Sub
+        End If
 
         strLinhaCufra = RTrim(strLinhaCifra)
         strLinhaTsexto = RTrim(strLinhaTexto)
@@ -1859,6 +1864,7 @@ Public Class mdiCifra
             strTextoAcumulado = strTextoAcumulado & " " & strLinhaTsexto
         End If
 
+Finalizar:
         If finalTexto Then
             rchTemp.Text = rchTemp.Text & vbCrLf & strCifraAcumulada & vbCrLf & strTextoAcumulado
             strCifraAcumulada = ""
@@ -1916,7 +1922,8 @@ Public Class mdiCifra
         ' Past 80 columns, the code searches backwards from column 79 for a column that is
         ' blank in both the lyric and the chord line, so no word or chord is cut. Example:
         ' with a blank at column 74, columns 0 to 73 are output and the rest carries over. If
-        ' no such column exists, nothing is output and the text keeps growing.
+        ' no such column exists, nothing is output and the text keeps growing until the closing
+        ' call.
         If m > 80 Then
             Dim n As Integer = strTextoQuebrado.Length
             Dim iContSlip As Integer = 79
@@ -1935,12 +1942,16 @@ Public Class mdiCifra
                         strCifraQuebrada = strCifraQuebrada.Substring(iContSlip, n - iContSlip)
                         If finalTexto Then
                             rchTemp.Text = rchTemp.Text & vbCrLf & strCifraQuebrada & vbCrLf & strTextoQuebrado
+                            strCifraQuebrada = ""
+                            strTextoQuebrado = ""
                         End If
                         Exit Do
                     End If
                 End If
                 iContSlip -= 1
             Loop Until iContSlip < 0
+            ' With no break found, the closing call still outputs the whole text and clears it.
+            If finalTexto Then AddLinhaInteiraLinhaQuebrada("", "", True)
         ElseIf m >= 70 Then
             rchTemp.Text = rchTemp.Text & vbCrLf & strCifraQuebrada & vbCrLf & strTextoQuebrado
             strCifraQuebrada = ""
@@ -2090,6 +2101,8 @@ Public Class mdiCifra
         Catch excpt As Exception
             'Okay
         End Try
+        printFont.Dispose()
+        printBrush.Dispose()
 
     End Sub
     'sub nomeArquivo_visualizarImprimirMenu_click

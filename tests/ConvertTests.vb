@@ -212,11 +212,26 @@ Module ConvertTests
                                                                                                           g.Close()
                                                                                                       End Sub)
                                         End Sub)
+        ' G dropped on the second Am, Yes: every Am becomes G and keeps its index
+        Converter("Todas", "Am" & vbCrLf & "um" & vbCrLf & "Am    G" & vbCrLf & "dois", Sub(f)
+                                                                                        proc = Arrastar(Figura(2), Figura(1).Left - Figura(2).Left, 0)
+                                                                                        Responder("Figuras coincidentes...", DialogResult.Yes)
+                                                                                        Esperar(Function(g) g Is frmCifraA AndAlso proc.HasExited, Sub(g)
+                                                                                                                                                      Igual("320003xxG|320003xxG|xxxxxxxxNC", Juntar(arrCifra), "all replaced")
+                                                                                                                                                      Verdade(Figura(0) IsNot Nothing And Figura(1) IsNot Nothing, "each G has its index")
+                                                                                                                                                      g.Close()
+                                                                                                                                                  End Sub)
+                                                                                    End Sub)
     End Sub
 
     Sub Semelhantes()
         Dim proc As Diagnostics.Process = Nothing
-        Converter("Semelhantes", Cancao, Sub(f)
+        Dim arquivo As String = Path.Combine(Pasta, "CGChords.txt")
+        Dim dicionario As Byte() = File.ReadAllBytes(arquivo)
+        ' An Am that only the file's last line holds
+        File.AppendAllText(arquivo, "x0x210xxAm" & vbCrLf)
+        Try
+            Converter("Semelhantes", Cancao, Sub(f)
                                              Dim a As Point = Figura(0).PointToScreen(New Point(24, 40))
                                              proc = Xdo(String.Format("mousemove {0} {1} sleep 0.2 click 3 sleep 0.5 key Down sleep 0.2 key Return sleep 0.5", a.X, a.Y))
                                              Esperar(Function(g) g Is frmCifraA AndAlso proc.HasExited, Sub(g)
@@ -230,11 +245,15 @@ Module ConvertTests
                                                                                                                codigos.Add(CStr(c.Tag))
                                                                                                            Next
                                                                                                            Verdade(codigos.Contains("x02210xxAm") And codigos.Contains("x02010xxAm7") And codigos.Contains("x02220xxA"), "Am, Am7 and A in " & String.Join(" ", codigos))
+                                                                                                           Verdade(codigos.Contains("x0x210xxAm"), "the file's last line in " & String.Join(" ", codigos))
                                                                                                            Verdade(Not codigos.Contains("x32010xxC"), "C is not close")
                                                                                                            lista.Close()
                                                                                                            g.Close()
                                                                                                        End Sub)
                                          End Sub)
+        Finally
+            File.WriteAllBytes(arquivo, dicionario)
+        End Try
     End Sub
 
     Sub Teclas()
@@ -300,6 +319,13 @@ Module ConvertTests
         Igual("24422202F#m,Gbm", APesquisarCifraCodificada("Gbm"), "Gbm")
         Igual("x2425212B4/7,B7sus4", APesquisarCifraCodificada("B7s4"), "B7s4")
         Igual("", APesquisarCifraCodificada("Q9"), "Q9")
+        Dim dicionario As String() = arrCifraCodificada
+        Try
+            arrCifraCodificada = dicionario.Concat({"x4x3x2xxF#7/9"}).ToArray
+            Igual("x4x3x2xxF#7/9", APesquisarCifraCodificada("(F#9/7"), "(F#9/7, inverted and out of its parenthesis")
+        Finally
+            arrCifraCodificada = dicionario
+        End Try
     End Sub
 
     Sub Limites()

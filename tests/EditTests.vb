@@ -41,7 +41,15 @@ Module EditTests
     End Function
 
     Sub Pesquisar()
-        Igual("x4666414C#,Db", String.Join(" ", Buscar("C#", frmSearchCifra.rdbMesmo)), "same name")
+        Dim dicionario As String() = arrCifraCodificada
+        Try
+            ' A blank and a short line in the dictionary hold no chord.
+            arrCifraCodificada = {"", "x0221"}.Concat(dicionario).ToArray
+            Igual("x4666414C#,Db", String.Join(" ", Buscar("C#", frmSearchCifra.rdbMesmo)), "same name")
+            Igual("x02210xxAm", APesquisarCifraCodificada("Am"), "a chord of the song")
+        Finally
+            arrCifraCodificada = dicionario
+        End Try
         Igual("x4666414C#,Db x4665414C#m,Dbm x4646414C#7,Db7 x4645414C#m7,Dbm7", String.Join(" ", Buscar("C#", frmSearchCifra.rdbIniciando)), "starting with")
         Igual("x2323xxxBm7(5-),Bm7b5", String.Join(" ", Buscar("(5-)", frmSearchCifra.rdbQualquer)), "containing")
         Igual("x2323xxxBm7(5-),Bm7b5", String.Join(" ", Buscar("Bm7(5-)", frmSearchCifra.rdbMesmo)), "same name with -")
@@ -195,18 +203,21 @@ Module EditTests
         frmTitulo.rchTexto.Text = "Titulo"
         frmTexto.rchTexto.Text = "Am"
         frmTextoOriginal.rchTexto.Text = "uma linha escolhida"
+        textoOriginalAlterado = False
+        Janela.mnuConverter.Enabled = False
         frmTextoOriginal.Activate()
         frmTextoOriginal.rchTexto.Select(4, 5)
         Dim ponto As Point = frmTextoOriginal.rchTexto.PointToScreen(New Point(40, 8))
         XdoEsperar(String.Format("mousemove {0} {1} click 3 sleep 0.5 key Escape sleep 0.3", ponto.X, ponto.Y))
         Verdade(frmTextoOriginal.mnuColarTitulo.Enabled And frmTextoOriginal.mnuColarTexto.Enabled, "send items enabled in the original text")
         frmTextoOriginal.rchTexto.Select(4, 5)
-        Dim alterado As Boolean = textoOriginalAlterado
         frmTextoOriginal.mnuColarTitulo.PerformClick()
+        Igual(False, textoOriginalAlterado, "the original is not changed by the title")
         frmTextoOriginal.mnuColarTexto.PerformClick()
         Igual("Titulolinha", frmTitulo.rchTexto.Text, "title")
         Igual("Amlinha", frmTexto.rchTexto.Text, "text to convert")
-        Igual(alterado, textoOriginalAlterado, "the original is not changed by it")
+        Igual(False, textoOriginalAlterado, "the original is not changed by it")
+        Verdade(Janela.mnuConverter.Enabled, "a text to convert enables Converter")
     End Sub
 
     Sub LarguraA4()
@@ -235,6 +246,13 @@ Module EditTests
         Janela.mnuDesfazerLargura.PerformClick()
         Igual(String.Join("|", original), String.Join("|", frmTexto.rchTexto.Lines), "undone")
         Verdade(Not Janela.mnuDesfazerLargura.Enabled, "undo only once")
+        ' A lone last chord line past 80 columns is output once, and nothing of it is left over.
+        frmTexto.rchTexto.Lines = {"A", "x".PadRight(60, "x"c), "C".PadRight(24) & "D"}
+        Janela.mnuLarguraA4.PerformClick()
+        Igual(1, Text.RegularExpressions.Regex.Matches(frmTexto.rchTexto.Text, "D").Count, "the last chord line")
+        frmTexto.rchTexto.Lines = {"E", "fim"}
+        Janela.mnuLarguraA4.PerformClick()
+        Igual("|E   |fim ", String.Join("|", frmTexto.rchTexto.Lines), "the next rewrap")
     End Sub
 
 End Module

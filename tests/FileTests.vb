@@ -106,6 +106,34 @@ Module FileTests
         frmTexto.rchTexto.Text = ConvertTests.Cancao
         Converter("Depois", ConvertTests.Cancao, Sub(f) f.Close())
         Igual(7, arrCifra.Count, "converts after the bad file")
+
+        ' The original text starting with the lyric, and a code too short to draw
+        Dim letraPrimeiro As String = Path.Combine(Musicas, "letra-primeiro.cfr")
+        File.WriteAllLines(letraPrimeiro, New String() {"cifrac", "begintitulo", "   Titulo", "endtitulo", "begintextocifra", "   primeira letra", "endtextocifra", _
+            "begincifra", "   fig", "       local = x0221", "       left  = 0", "       top   = 0", "endcifra", "begintextooriginal", "primeira letra", "endtextooriginal", ""})
+        noMoreShow = False
+        Esperar(Function(g) g.Text = "Abrir Arquivo...", Arquivo(letraPrimeiro))
+        Esperar(Function(g) TypeOf g Is frmMsgErro, Sub(g) CType(g, frmMsgErro).btnContinuar.PerformClick())
+        Esperar(Function(g) g Is frmCifraA, Sub(g)
+                                                Verdade(ConvertTests.Rotulos(Figura(0)).Contains("x0221"), "the short code as a missing chord")
+                                                g.Close()
+                                            End Sub)
+        Janela.mnuAbrir.PerformClick()
+        Confirmar()
+        Igual("primeira letra", frmTexto.rchTexto.Text.Trim, "text to convert")
+
+        ' A song of chords with no lyric
+        Dim semLetra As String = Path.Combine(Musicas, "sem-letra.cfr")
+        File.WriteAllLines(semLetra, New String() {"cifrac", "begintitulo", "   Titulo", "endtitulo", "begintextocifra", "endtextocifra", _
+            "begincifra", "   fig", "       local = x02210xxAm", "       left  = 0", "       top   = 0", "endcifra", "begintextooriginal", "Am", "endtextooriginal", ""})
+        Esperar(Function(g) g.Text = "Abrir Arquivo...", Arquivo(semLetra))
+        Esperar(Function(g) g Is frmCifraA, Sub(g)
+                                                Verdade(Figura(0) IsNot Nothing, "the chord drawn")
+                                                g.Close()
+                                            End Sub)
+        Janela.mnuAbrir.PerformClick()
+        Confirmar()
+        Igual("", frmTexto.rchTexto.Text, "no lyric, no text to convert")
     End Sub
 
     Sub Recentes()

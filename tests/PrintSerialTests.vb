@@ -113,16 +113,23 @@ Module PrintSerialTests
                                                               End Sub))
         Verdade(Paginas(completo) >= 2, "full diagrams take two pages or more: " & Paginas(completo))
         ConferirCifra(completo, 14)
-        Converter("Paginas", letra, Sub(f)
-                                        Esperar(Function(g) g IsNot f, Sub(g)
-                                                                           Verdade(g.Text.Contains("Page"), "page setup: " & g.Text)
-                                                                           g.DialogResult = DialogResult.Cancel
-                                                                       End Sub)
-                                        frmCifraA.mnuConfigurar.PerformClick()
-                                        Esperar(Function(g) TypeOf g Is PrintPreviewDialog, Sub(g) g.Close())
-                                        frmCifraA.mnuVisualizar.PerformClick()
-                                        f.Close()
-                                    End Sub)
+        ' The preview's Print prints the document it showed, as on Windows: Mono's button does nothing,
+        ' and its preview keeps its own print controller on the document.
+        ConferirCifra(Imprimir(Sub() Converter("Paginas", letra, Sub(f)
+                                                                     Esperar(Function(g) g IsNot f, Sub(g)
+                                                                                                        Verdade(g.Text.Contains("Page"), "page setup: " & g.Text)
+                                                                                                        g.DialogResult = DialogResult.Cancel
+                                                                                                    End Sub)
+                                                                     frmCifraA.mnuConfigurar.PerformClick()
+                                                                     Esperar(Function(g) TypeOf g Is PrintPreviewDialog, Sub(g)
+                                                                                                                            CType(g, PrintPreviewDialog).PrintPreviewControl.Refresh()
+                                                                                                                            CType(g, PrintPreviewDialog).Document.PrintController = New Printing.StandardPrintController
+                                                                                                                            CType(g, PrintPreviewDialog).Document.Print()
+                                                                                                                            g.Close()
+                                                                                                                        End Sub)
+                                                                     frmCifraA.mnuVisualizar.PerformClick()
+                                                                     f.Close()
+                                                                 End Sub)), 14)
         Esperar(Function(f) TypeOf f Is frmLinhas, Sub(f)
                                                        CType(f, frmLinhas).nudLinhas.Value = 2
                                                        CType(f, frmLinhas).btnOk.PerformClick()
