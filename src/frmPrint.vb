@@ -372,8 +372,8 @@ Next_chord:
 
     ''' <summary>
     ''' The chord string holds six string positions ("x" or a fret digit), a barre digit at index 6,
-    ''' "x" or 0 to 6 at index 7, and the name from index 8 on. It needs at least eight characters
-    ''' or Substring throws.
+    ''' "x" or 0 to 6 at index 7, and the name from index 8 on. A shorter string is invalid: Mid
+    ''' gives "" past its end.
     ''' </summary>
     Public Sub MontarCifraPrint(ByVal strArrCifra As String)
         ' Both the diagram and the name-only bitmap are rebuilt on each call, and DrawNome writes
@@ -396,14 +396,14 @@ Next_chord:
         ' character replaces the whole string with "xxxxxxxxInvalid", which later checks accept
         ' and which draws the name "Invalid".
         For intX As Integer = 0 To 5
-            Select Case strArrCifra.Substring(intX, 1)
+            Select Case Mid(strArrCifra, intX + 1, 1)
                 Case "x", "0", "1", "2", "3", "4", "5", "6", "7", "8", "9"
                 Case Else
                     strArrCifra = "xxxxxxxxInvalid"
             End Select
         Next
         For intX As Integer = 6 To 6
-            Select Case strArrCifra.Substring(intX, 1)
+            Select Case Mid(strArrCifra, intX + 1, 1)
                 Case "x"
                     strPestana = "x"
                 ' Barre values above 4 count as no barre.
@@ -414,7 +414,7 @@ Next_chord:
             End Select
         Next
         For intX As Integer = 7 To 7
-            Select Case strArrCifra.Substring(intX, 1)
+            Select Case Mid(strArrCifra, intX + 1, 1)
                 Case "x", "0", "1", "2", "3", "4", "5", "6"
                 Case Else
                     strArrCifra = "xxxxxxxxInvalid"
@@ -520,9 +520,9 @@ Next_chord:
         strTemp = Trim(strArrCifra)
         intTemp = strTemp.Length
         Dim strNome As String
-        ' The name is everything after the eight code characters of the trimmed string. A trimmed
-        ' string shorter than eight characters throws.
-        strNome = strTemp.Substring(8, intTemp - 8)
+        ' The name is everything after the eight code characters of the trimmed string, empty for
+        ' a shorter string.
+        strNome = Mid(strTemp, 9)
 
         intTemp = yDedilhado + larguraDedilhado
         ' These margins roughly centre names of up to five characters in the 46-wide bitmap.

@@ -116,6 +116,7 @@ Module FileTests
         Esperar(Function(g) TypeOf g Is frmMsgErro, Sub(g) CType(g, frmMsgErro).btnContinuar.PerformClick())
         Esperar(Function(g) g Is frmCifraA, Sub(g)
                                                 Verdade(ConvertTests.Rotulos(Figura(0)).Contains("x0221"), "the short code as a missing chord")
+                                                Verdade(PrintSerialTests.LinhasImpressas(PrintSerialTests.Imprimir(Sub() frmCifraA.mnuImprimir.PerformClick())).Contains("primeira letra"), "printed")
                                                 g.Close()
                                             End Sub)
         Janela.mnuAbrir.PerformClick()
