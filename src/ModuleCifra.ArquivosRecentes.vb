@@ -420,7 +420,7 @@ Partial Module ModuleCifra
     Public Sub AMostrarCifrasPesquisadas(ByVal arrCifraCod As ArrayList, ByVal nomeCifra As String)
 
         Dim i As Integer
-        Dim intCifraCod As String
+        Dim strCifraCod As String
         Dim picNovaCifra As PictureBox
         Dim frmNova As New frmPesquisarA
         frmNova.Text = nomeCifra
@@ -442,15 +442,15 @@ Partial Module ModuleCifra
         While i <= (arrCifraCod.Count - 1)
             For j As Integer = 0 To intNumH - 1
                 picNovaCifra = New PictureBox
-                intCifraCod = CStr(arrCifraCod.Item(i))
-                picNovaCifra = AMontarCifra(intCifraCod)
+                strCifraCod = CStr(arrCifraCod.Item(i))
+                picNovaCifra = AMontarCifra(strCifraCod)
                 picNovaCifra.BackColor = System.Drawing.Color.Gold
 
                 picNovaCifra.TabStop = True
                 picNovaCifra.Location = New Point(intPosX, intPosY)
 
                 ' Here Tag holds the chord code, not a figure index as in rchCifra.
-                picNovaCifra.Tag = intCifraCod
+                picNovaCifra.Tag = strCifraCod
                 picNovaCifra.Visible = True
                 frmNova.Controls.Add(picNovaCifra)
                 AddHandler picNovaCifra.MouseDown, AddressOf ApicCifraPesquisadaMouseDown

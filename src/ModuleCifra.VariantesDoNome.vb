@@ -7,7 +7,7 @@ Partial Module ModuleCifra
 	Private Function AVerificarInvertendo(ByVal strNomeCifra As String) As String
 		
 		
-		Dim k, strTraco As Integer
+		Dim k, intTraco As Integer
 		Dim df, d As String
 		Dim strRetorne As String
 		
@@ -71,41 +71,41 @@ Inverta:
 
         If k = 0 Then GoTo Sair
 
-        ' Every slice is measured from the first "/" in the name; strTraco becomes its 0-based
+        ' Every slice is measured from the first "/" in the name; intTraco becomes its 0-based
         ' index.
-        strTraco = InStr(d, "/")
-        strTraco = strTraco - 1
+        intTraco = InStr(d, "/")
+        intTraco = intTraco - 1
 
         Select Case k
             Case 2
 
-                ' Case 2 swaps single digits around the slash. "C7/9" gives strTraco 2 and "C9/7".
+                ' Case 2 swaps single digits around the slash. "C7/9" gives intTraco 2 and "C9/7".
                 ' Anything after the digit that follows the slash is dropped.
-                df = d.Substring(0, strTraco - 1)
-                df = df & d.Substring(strTraco + 1, 1)
+                df = d.Substring(0, intTraco - 1)
+                df = df & d.Substring(intTraco + 1, 1)
                 df = df & "/"
-                df = df & d.Substring(strTraco - 1, 1)
+                df = df & d.Substring(intTraco - 1, 1)
 
             Case 3, 4, 6
 
-                If strTraco < 3 Then GoTo Sair
+                If intTraco < 3 Then GoTo Sair
 
-                df = d.Substring(0, strTraco - 2)
-                df = df & d.Substring(strTraco + 1, 1)
+                df = d.Substring(0, intTraco - 2)
+                df = df & d.Substring(intTraco + 1, 1)
                 df = df & "/"
                 ' Case 3 turns "C13/9" into "C9/13", and case 4 turns "C7+/9" into "C9/7+". The
                 ' guard keeps the two-character slice inside the string.
-                df = df & d.Substring(strTraco - 2, 2)
+                df = df & d.Substring(intTraco - 2, 2)
 
             Case 1, 5, 7
 
-                If strTraco < 2 Then GoTo Sair
+                If intTraco < 2 Then GoTo Sair
 
                 ' Case 1 turns "C7/11" into "C11/7", and case 5 turns "C7/9+" into "C9+/7".
-                df = d.Substring(0, strTraco - 1)
-                df = df & d.Substring(strTraco + 1, 2)
+                df = d.Substring(0, intTraco - 1)
+                df = df & d.Substring(intTraco + 1, 2)
                 df = df & "/"
-                df = df & d.Substring(strTraco - 1, 1)
+                df = df & d.Substring(intTraco - 1, 1)
 
             Case 8 'não inverte ou existe!
 
@@ -136,7 +136,7 @@ Sair:
     ''' </summary>
     Private Function VerificarInvertendo(ByVal NomeDaCifraInexistente As String) As Boolean
 
-        Dim k, strTraco, n As Integer
+        Dim k, intTraco, n As Integer
         Dim c, d, strTroca As String
         Dim existeX As Boolean
         Dim i As Integer
@@ -157,17 +157,17 @@ Inicio:
         d = strTroca
         strTroca = d.Replace(".", "_")
         d = strTroca
-        strTraco = InStr(d, "-")
+        intTraco = InStr(d, "-")
 
-        If strTraco > 1 Then
+        If intTraco > 1 Then
 
-            strTraco = strTraco - 1
+            intTraco = intTraco - 1
 
         End If
 
         If d Like "*?-*" Then
 
-            strTraco = InStr(d, "-")
+            intTraco = InStr(d, "-")
 
         End If
 

@@ -5,7 +5,7 @@ Imports System.IO
 Partial Module ModuleCifra
 
     Public strCifraPesquisada As String
-    Public boolTemp As Boolean
+    Public primeiraCifraDaLinha As Boolean
     Public strTemp As String
     Public lngTemp As Long
     Public dblTemp As Double

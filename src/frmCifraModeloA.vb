@@ -244,9 +244,9 @@ Public Class frmCifraModeloA
 
 		'gravando arquivos...
 		Try
-			Dim FILE_NAME As System.IO.FileStream = New System.IO.FileStream(strUltimoPathUsado, FileMode.Create, FileAccess.Write)
+			Dim fsArquivo As System.IO.FileStream = New System.IO.FileStream(strUltimoPathUsado, FileMode.Create, FileAccess.Write)
 			Try
-				Dim objWriter As StreamWriter = New System.IO.StreamWriter(FILE_NAME, System.Text.Encoding.Default)
+				Dim objWriter As StreamWriter = New System.IO.StreamWriter(fsArquivo, System.Text.Encoding.Default)
 				Try
 					' The file format is a "cifrac" header, then begin/end sections in this order.
 					' Section lines are indented 3 spaces, figure fields 7, and original text is
@@ -318,7 +318,7 @@ continua:
 					Return False
 				Finally
 					objWriter.Close()
-					FILE_NAME.Close()
+					fsArquivo.Close()
 				End Try
 
 			Catch ex As Exception
@@ -468,7 +468,7 @@ continua:
 		cifraModificada = True
 
 		Dim pic As New PictureBox
-		Dim i, j, k, leftControl, leftMoveOver, indexTemp As Integer
+		Dim i, j, k, linhaMaisProxima, leftMoveOver, topMaisProximo As Integer
 		Dim leftAposica As Integer
 
 		'tirar o PicMoveOverFrmCifra da tela
@@ -541,30 +541,30 @@ continua:
 				End If
 				If i < selected Then
 					selected = i
-					indexTemp = CInt(arrTopFigura.Item(k))
-					leftControl = CInt(arrPosicaoY.Item(k))
+					topMaisProximo = CInt(arrTopFigura.Item(k))
+					linhaMaisProxima = CInt(arrPosicaoY.Item(k))
 				End If
 			Next
 			If selected = j Then
 				pic.Top = arrTopFigura.Item(0)
 				intLinhaDropOver = CInt(arrPosicaoY.Item(0))
 			Else
-				pic.Top = indexTemp
-				intLinhaDropOver = leftControl
+				pic.Top = topMaisProximo
+				intLinhaDropOver = linhaMaisProxima
 			End If
 		End If
 
-		Dim selectedCol As Integer
+		Dim larguraLblC As Integer
 		strTemp = "A".PadRight(1, CChar("A"))
 
 		' lblC holds 40 characters in a monospaced font, so its width spans 40 columns. Example:
 		' width 320 and X = 104 give column 104*40/320 = 13.
 		frmCifraA.lblC.Text = "AAAAAAAAAAAAAAAAAAAAAAAAAAAAAAAAAAAAAAAA"
-		selectedCol = frmCifraA.lblC.Width
+		larguraLblC = frmCifraA.lblC.Width
 		If pic.Location.X < 0 Then
 			leftAposica = 0
 		Else
-			leftAposica = CInt((pic.Location.X * 40) / selectedCol)
+			leftAposica = CInt((pic.Location.X * 40) / larguraLblC)
 		End If
 		leftMoveOver = CInt(leftAposica)
 		leftAposica = PosHorizontal(leftMoveOver)

@@ -15,7 +15,7 @@ Public Class frmFormText
 
     End Sub
 
-    Private Sub frminal_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmFormText_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     End Sub
 

@@ -78,7 +78,7 @@ Public Class frmPesquisar
     ''' Rebuilds the grid from the files in the imagens folder that match strCifraPesquisada. With
     ''' no match the upper bound is -1, the loop is skipped and the window is shown empty.
     ''' </summary>
-    Private Sub MostrarrrrrCifrasPesquisadas()
+    Private Sub MostrarCifrasPesquisadas()
         'Mostrar Todas as Cifras Pesquisadas
         Dim ctrFiguras As Integer
         Dim pic As PictureBox, FName As String

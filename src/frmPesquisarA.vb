@@ -23,14 +23,14 @@ Public Class frmPesquisarA
 
     End Sub
 
-    Private Sub frmPesquisar_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPesquisarA_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.AutoScroll = True
     End Sub
 
     ''' <summary>
     ''' Hidden instead of closed, so the instance and its pictures survive.
     ''' </summary>
-    Private Sub frmPesquisar_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+    Private Sub frmPesquisarA_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         Me.Visible = False
         e.Cancel = True
     End Sub
@@ -39,31 +39,31 @@ Public Class frmPesquisarA
     ''' The grid is laid out in ResizeEnd, once after the user finishes resizing, not on every size
     ''' step.
     ''' </summary>
-    Private Sub frmPesquisar_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.SizeChanged
+    Private Sub frmPesquisarA_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.SizeChanged
         Exit Sub
     End Sub
 
-    Private Sub frmPesquisar_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
+    Private Sub frmPesquisarA_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         Me.AutoScrollPosition = New System.Drawing.Point(0, 0)
     End Sub
 
-    Private Sub frmPesquisar_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles MyBase.DragDrop
+    Private Sub frmPesquisarA_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles MyBase.DragDrop
         Me.Controls.Remove(picMoveOverfrmPesquisar)
         picMoveOverfrmPesquisar.Visible = False
     End Sub
 
-    Private Sub frmPesquisar_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles MyBase.DragEnter
+    Private Sub frmPesquisarA_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles MyBase.DragEnter
         e.Effect = DragDropEffects.All
         Me.Controls.Add(picMoveOverfrmPesquisar)
     End Sub
 
-    Private Sub frmPesquisar_DragLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.DragLeave
+    Private Sub frmPesquisarA_DragLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.DragLeave
         ' The drag marker is removed when the drag leaves the window.
         Me.Controls.Remove(picMoveOverfrmPesquisar)
         Me.SuspendLayout()
     End Sub
 
-    Private Sub frmPesquisar_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.GotFocus
+    Private Sub frmPesquisarA_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.GotFocus
         Me.ResumeLayout()
 
         If frmPesquisarCifra.WindowState = FormWindowState.Minimized Then

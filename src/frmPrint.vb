@@ -60,7 +60,7 @@ Public Class frmPrint
             Dim floPX As Integer
             floPX = (gPP.MeasureString("AAAAA", myFont)).Width
 
-            Dim inti, intPrintAreaYposition, intPYTranspose As Integer
+            Dim inti, intPrintAreaYposition, intPYChord As Integer
 
             For inti = 0 To arrTitulo.Count - 1
                 strTemp = arrTitulo.Item(inti).ToString
@@ -114,7 +114,7 @@ Next_chord:
             Dim floPX As Integer
             floPX = (gPP.MeasureString("AAAAA", myFont)).Width
 
-            Dim inti, intPrintAreaYposition, intPYTranspose, intChordCount As Integer
+            Dim inti, intPrintAreaYposition, intPYChord, intChordCount As Integer
 
             For inti = 0 To arrTitulo.Count - 1
                 strTemp = arrTitulo.Item(inti).ToString
@@ -189,8 +189,8 @@ Next_chord:
             strPageNumber = "Pág." & Convert.ToString(pagNumero)
             gPP.DrawString(strPageNumber, myFont, myBrush, 650, 0)
 
-            Dim inti, intj, intPrintAreaYposition, intPYend, intPYTranspose As Integer
-            Dim blnTransposed, blnPrintChordNameOnly As Boolean
+            Dim inti, intj, intPrintAreaYposition, intPYend, intPYChord As Integer
+            Dim blnLinePrinted, blnPrintChordNameOnly As Boolean
             Dim strLine, strLetters, strChordStructure As String
             Dim intPXstart As Integer
 
@@ -249,10 +249,10 @@ Next_chord:
                 End If
                 ' Chords are drawn only on a pass that printed a lyric line. Blank entries draw
                 ' nothing and do not count as lines.
-                blnTransposed = True
+                blnLinePrinted = True
                 blnPrintChordNameOnly = False
                 If strTemp = "" Then
-                    blnTransposed = False
+                    blnLinePrinted = False
                 End If
                 ' Name-only mode applies only when the limit is from 1 to 8.
                 If intLinhasAimprimir >= 1 And intLinhasAimprimir <= 8 Then
@@ -261,7 +261,7 @@ Next_chord:
                     End If
                 End If
 
-                If blnTransposed Then  'signals start of a new chord line
+                If blnLinePrinted Then
                     For intj = 0 To arrPosicaoY.Count - 1
                         strLine = CType(arrPosicaoY.Item(intj), String)
                         ' Chord entries are keyed by twice the zero-based lyric line number across
@@ -272,20 +272,20 @@ Next_chord:
                                 ' Vertical placement uses the line count on this page instead, so
                                 ' the first line of a later page is placed as key "0". If the call
                                 ' throws, the value from the previous chord, or 0, is kept.
-                                intPYTranspose = yOrigemBitmap(Convert.ToString((intPrintLineCounter - 1) * 2))
+                                intPYChord = yOrigemBitmap(Convert.ToString((intPrintLineCounter - 1) * 2))
                             Catch ex As Exception
 
                             End Try
-                            intPYTranspose = intPYTranspose + intPrintAreaYposition
+                            intPYChord = intPYChord + intPrintAreaYposition
                             strLetters = CType(arrPosicaoX.Item(intj), String)
                             intPXstart = xOrigemBitmap(strLetters)
                             strChordStructure = CType(arrCifra.Item(intj), String)
                             If blnPrintChordNameOnly Then
                                 MontarNomeCifraPrint(Trim(strChordStructure))
-                                gPP.DrawImage(bmpNomeCifra, New Rectangle(intPXstart, intPYTranspose, 46, 10))
+                                gPP.DrawImage(bmpNomeCifra, New Rectangle(intPXstart, intPYChord, 46, 10))
                             Else
                                 MontarCifraPrint(Trim(strChordStructure))
-                                gPP.DrawImage(bmpCifra, New Rectangle(intPXstart, intPYTranspose, 46, 66))
+                                gPP.DrawImage(bmpCifra, New Rectangle(intPXstart, intPYChord, 46, 66))
                             End If
                         End If
                     Next
@@ -444,7 +444,7 @@ Next_chord:
     Public Sub DrawNumerador(ByVal strArrCifra As String)
         'exactly the same as in cifra module
         Dim intX, intY As Integer
-        Dim intTemp, intNumero, intX3 As Integer
+        Dim intTemp, intXNumerador, intYNumerador As Integer
         Dim strNewCifraText As String
         Dim fntNum As New Font("Courier New", 8, FontStyle.Regular)
         Dim fntNum2 As New Font("Microsoft Sans Serif", 6.75, FontStyle.Regular)
@@ -498,10 +498,9 @@ Next_chord:
                     Case "1", "2", "3", "4"
                         intY = CType(strPestana, Integer) - 1
                 End Select
-                ' intNumero is the label's X and intX3 its Y.
-                intNumero = CType((larguraBola / 2) + (intY * espHorizontal), Integer) + 1
-                intX3 = 1
-                gCifra.DrawString(strNumerador, fntNum3, escPreto, intNumero, intX3)
+                intXNumerador = CType((larguraBola / 2) + (intY * espHorizontal), Integer) + 1
+                intYNumerador = 1
+                gCifra.DrawString(strNumerador, fntNum3, escPreto, intXNumerador, intYNumerador)
             Case Else
                 strNumerador = "x"
         End Select

@@ -47,20 +47,20 @@ Partial Public Class frmSearch
             strAchar = "*" & strAchar & "*"
         End If
 
-        Dim objQueue As ArrayList
+        Dim arrCifrasEncontradas As ArrayList
 
         '------------------------------------------
         'PESQUISA A PRIMEIRA PASSO - todas as cifras
-        objQueue = APesquisarAcordesIguaisArrayArquivo(strAchar)
+        arrCifrasEncontradas = APesquisarAcordesIguaisArrayArquivo(strAchar)
         '------------------------------------------
 
-        qtdeDif = objQueue.Count
+        qtdeDif = arrCifrasEncontradas.Count
 
         If qtdeDif > 0 Then
             strTemp = "Resultado da pesquisa..."
             '------------------------------------------
             'MOSTRA NO GRÁFICO APARTIR DE UM ArrayList
-            Call AMostrarCifrasPesquisadas(objQueue, "Resultado da pesquisa...")
+            Call AMostrarCifrasPesquisadas(arrCifrasEncontradas, "Resultado da pesquisa...")
             '-----------------------------------------
         Else
             MsgBox("Nenhuma cifra encontrada!", _

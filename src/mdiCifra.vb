@@ -304,7 +304,7 @@ Public Class mdiCifra
         End If
 
     End Sub
-    Private Sub MenuItem2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuNovo.Click
+    Private Sub mnuNovo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuNovo.Click
         'Novo Texto
         NovoTextoOriginal()
 
@@ -545,7 +545,7 @@ Public Class mdiCifra
     ''' <summary>
     ''' Chords on one line are kept at least 6 columns apart. Example: "  E D" gives E at 2, and
     ''' D at max(4, 2 + 6) = 8. A chord that is not the first one but follows a chord in column
-    ''' 0 still goes through the zero branch. It gets at least column 6 there, because boolTemp
+    ''' 0 still goes through the zero branch. It gets at least column 6 there, because primeiraCifraDaLinha
     ''' is already False.
     ''' </summary>
     Private Sub AAtualizaArrayCifraPosicao()
@@ -569,8 +569,8 @@ Public Class mdiCifra
 
         If intPosicaoXAnterior = 0 Then
 
-            If boolTemp Then
-                boolTemp = False
+            If primeiraCifraDaLinha Then
+                primeiraCifraDaLinha = False
             Else
                 If intTemp < 6 Then intTemp = 6
             End If
@@ -604,8 +604,8 @@ Public Class mdiCifra
 
         If intPosicaoXAnterior = 0 Then
 
-            If boolTemp Then
-                boolTemp = False
+            If primeiraCifraDaLinha Then
+                primeiraCifraDaLinha = False
             Else
                 If intTemp < 6 Then intTemp = 6
 
@@ -641,7 +641,7 @@ Public Class mdiCifra
         strTempoD = String.Empty
         ' Set before the first chord of each line, so AAtualizaArrayCifraPosicao keeps that
         ' chord's real column instead of forcing it to at least 6.
-        boolTemp = True
+        primeiraCifraDaLinha = True
 
         For x = 1 To intLenghtTexto
 
@@ -692,7 +692,7 @@ Public Class mdiCifra
         strVarredura = RTrim(strTemp)
         intLenghtTexto = Len(RTrim(strVarredura))
 
-        boolTemp = True
+        primeiraCifraDaLinha = True
 
         For x = 1 To intLenghtTexto
 
@@ -1807,7 +1807,7 @@ Public Class mdiCifra
     ''' padded so its chord and text lines have the same length.
     ''' </summary>
     Private Sub AddLinhaInteiraAoTextoAConverter(ByVal strLinhaCifra As String, ByVal strLinhaTexto As String, ByVal finalTexto As Boolean)
-        Dim strLinhaCufra, strLinhaTsexto As String, comprimento, comprimentoText As Integer
+        Dim strCifraAjustada, strTextoAjustado As String, comprimento, comprimentoText As Integer
 
         ' An empty pair adds nothing. On the closing call it still outputs what was collected.
         If Trim(strLinhaCifra) = "" And Trim(strLinhaTexto) = "" Then
@@ -1815,10 +1815,10 @@ Public Class mdiCifra
             Exit Sub
         End If
 
-        strLinhaCufra = RTrim(strLinhaCifra)
-        strLinhaTsexto = RTrim(strLinhaTexto)
-        comprimento = strLinhaCufra.Length
-        comprimentoText = strLinhaTsexto.Length
+        strCifraAjustada = RTrim(strLinhaCifra)
+        strTextoAjustado = RTrim(strLinhaTexto)
+        comprimento = strCifraAjustada.Length
+        comprimentoText = strTextoAjustado.Length
 
         Dim larguraMax, espacos2, m As Integer
 
@@ -1826,25 +1826,25 @@ Public Class mdiCifra
 
         ' The last chord gets room after it. Its length L is padded up to 6 columns. Example:
         ' "F#m" (3 characters) gets 3 spaces. A chord of 6 or more characters gets L spaces.
-        If strLinhaCufra.Length < 2 Then
+        If strCifraAjustada.Length < 2 Then
             espacos2 = 1
         Else
-            espacos2 = LenghtUltimaCifra(strLinhaCufra)
+            espacos2 = LenghtUltimaCifra(strCifraAjustada)
         End If
 
         If espacos2 < 6 Then
             espacos2 = 6 - espacos2
         End If
 
-        strLinhaCufra = strLinhaCufra.PadRight(comprimento + espacos2)
-        comprimento = strLinhaCufra.Length
+        strCifraAjustada = strCifraAjustada.PadRight(comprimento + espacos2)
+        comprimento = strCifraAjustada.Length
 
         If comprimento > comprimentoText Then
-            strLinhaTsexto = strLinhaTsexto.PadRight(comprimento)
-            comprimentoText = strLinhaTsexto.Length
+            strTextoAjustado = strTextoAjustado.PadRight(comprimento)
+            comprimentoText = strTextoAjustado.Length
         Else
-            strLinhaCufra = strLinhaCufra.PadRight(comprimentoText)
-            comprimento = strLinhaCufra.Length
+            strCifraAjustada = strCifraAjustada.PadRight(comprimentoText)
+            comprimento = strCifraAjustada.Length
         End If
 
         comprimento = comprimentoText
@@ -1857,11 +1857,11 @@ Public Class mdiCifra
         ' 86 > 80. The collected line is output and the new pair starts the next line.
         If m + 1 + comprimento > larguraMax Then
             rchTemp.Text = rchTemp.Text & vbCrLf & strCifraAcumulada & vbCrLf & strTextoAcumulado
-            strCifraAcumulada = strLinhaCufra
-            strTextoAcumulado = strLinhaTsexto
+            strCifraAcumulada = strCifraAjustada
+            strTextoAcumulado = strTextoAjustado
         Else
-            strCifraAcumulada = strCifraAcumulada & " " & strLinhaCufra
-            strTextoAcumulado = strTextoAcumulado & " " & strLinhaTsexto
+            strCifraAcumulada = strCifraAcumulada & " " & strCifraAjustada
+            strTextoAcumulado = strTextoAcumulado & " " & strTextoAjustado
         End If
 
 Finalizar:
@@ -1879,7 +1879,7 @@ Finalizar:
     ''' space. Because of this, the same column index is valid in both strings.
     ''' </summary>
     Private Sub AddLinhaInteiraLinhaQuebrada(ByVal strLinhaCifra As String, ByVal strLinhaTexto As String, ByVal finalTexto As Boolean)
-        Dim strLinhaCufra, strLinhaTsexto As String, comprimento, comprimentoText As Integer
+        Dim strCifraAjustada, strTextoAjustado As String, comprimento, comprimentoText As Integer
 
         ' The closing call passes an empty pair with finalTexto set. It outputs what is left
         ' and clears both strings, so the next run starts empty.
@@ -1893,10 +1893,10 @@ Finalizar:
             Exit Sub
         End If
 
-        strLinhaCufra = RTrim(strLinhaCifra)
-        strLinhaTsexto = RTrim(strLinhaTexto)
-        comprimento = strLinhaCufra.Length
-        comprimentoText = strLinhaTsexto.Length
+        strCifraAjustada = RTrim(strLinhaCifra)
+        strTextoAjustado = RTrim(strLinhaTexto)
+        comprimento = strCifraAjustada.Length
+        comprimentoText = strTextoAjustado.Length
 
         Dim larguraMax As Integer
 
@@ -1906,16 +1906,16 @@ Finalizar:
         ' match, so the next pair's chords do not touch the last chord.
         If comprimento > comprimentoText Then
             comprimento = comprimento + 5
-            strLinhaCufra = strLinhaCufra & Space(5)
-            strLinhaTsexto = strLinhaTsexto.PadRight(comprimento)
-            comprimentoText = strLinhaTsexto.Length
+            strCifraAjustada = strCifraAjustada & Space(5)
+            strTextoAjustado = strTextoAjustado.PadRight(comprimento)
+            comprimentoText = strTextoAjustado.Length
         Else
-            strLinhaCufra = strLinhaCufra.PadRight(comprimentoText)
-            comprimento = strLinhaCufra.Length
+            strCifraAjustada = strCifraAjustada.PadRight(comprimentoText)
+            comprimento = strCifraAjustada.Length
         End If
 
-        strTextoQuebrado &= strLinhaTsexto & " "
-        strCifraQuebrada &= strLinhaCufra & " "
+        strTextoQuebrado &= strTextoAjustado & " "
+        strCifraQuebrada &= strCifraAjustada & " "
 
         Dim m As Integer = strTextoQuebrado.Length
 
@@ -1926,20 +1926,20 @@ Finalizar:
         ' call.
         If m > 80 Then
             Dim n As Integer = strTextoQuebrado.Length
-            Dim iContSlip As Integer = 79
+            Dim intColunaQuebra As Integer = 79
             Dim caracter As String
             Do
-                caracter = strTextoQuebrado.Substring(iContSlip, 1)
+                caracter = strTextoQuebrado.Substring(intColunaQuebra, 1)
 
                 If Trim(caracter) = "" Or Trim(caracter) = vbTab Then
-                    Dim caracterC As String = strCifraQuebrada.Substring(iContSlip, 1)
+                    Dim caracterC As String = strCifraQuebrada.Substring(intColunaQuebra, 1)
                     If Trim(caracterC) = "" Or Trim(caracterC) = vbTab Then
                         Dim strBreak1, strBreak2 As String
-                        strBreak1 = strTextoQuebrado.Substring(0, iContSlip)
-                        strBreak2 = strCifraQuebrada.Substring(0, iContSlip)
+                        strBreak1 = strTextoQuebrado.Substring(0, intColunaQuebra)
+                        strBreak2 = strCifraQuebrada.Substring(0, intColunaQuebra)
                         rchTemp.Text = rchTemp.Text & vbCrLf & strBreak2 & vbCrLf & strBreak1
-                        strTextoQuebrado = strTextoQuebrado.Substring(iContSlip, n - iContSlip)
-                        strCifraQuebrada = strCifraQuebrada.Substring(iContSlip, n - iContSlip)
+                        strTextoQuebrado = strTextoQuebrado.Substring(intColunaQuebra, n - intColunaQuebra)
+                        strCifraQuebrada = strCifraQuebrada.Substring(intColunaQuebra, n - intColunaQuebra)
                         If finalTexto Then
                             rchTemp.Text = rchTemp.Text & vbCrLf & strCifraQuebrada & vbCrLf & strTextoQuebrado
                             strCifraQuebrada = ""
@@ -1948,8 +1948,8 @@ Finalizar:
                         Exit Do
                     End If
                 End If
-                iContSlip -= 1
-            Loop Until iContSlip < 0
+                intColunaQuebra -= 1
+            Loop Until intColunaQuebra < 0
             ' With no break found, the closing call still outputs the whole text and clears it.
             If finalTexto Then AddLinhaInteiraLinhaQuebrada("", "", True)
         ElseIf m >= 70 Then
@@ -2238,15 +2238,15 @@ Finalizar:
         End Try
     End Sub
     Private Sub tstDicas_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tstDicas.Click
-        Dim IsMax As Boolean
+        Dim estaMinimizado As Boolean
 
         frmDicas.Text = "CifraGráfica - dicas de uso..."
         frmDicas.WebBrowser1.Navigate(Application.StartupPath & "\dicas.htm")
         frmDicas.Show()
 
         ' Only a minimized window is restored. A maximized one keeps its state.
-        IsMax = frmDicas.WindowState = FormWindowState.Minimized
-        If IsMax Then
+        estaMinimizado = frmDicas.WindowState = FormWindowState.Minimized
+        If estaMinimizado Then
             frmDicas.WindowState = FormWindowState.Normal
         Else
 
@@ -2254,14 +2254,14 @@ Finalizar:
 
     End Sub
     Private Sub mnuDireito_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDireito.Click
-        Dim IsMax As Boolean
+        Dim estaMinimizado As Boolean
 
         frmDicas.Text = "CifraGráfica - direitos de uso do programa..."
         frmDicas.WebBrowser1.Navigate(Application.StartupPath & "\direitos.htm")
         frmDicas.Show()
 
-        IsMax = frmDicas.WindowState = FormWindowState.Minimized
-        If IsMax Then
+        estaMinimizado = frmDicas.WindowState = FormWindowState.Minimized
+        If estaMinimizado Then
             frmDicas.WindowState = FormWindowState.Normal
         Else
 
