@@ -78,14 +78,11 @@ Partial Module ModuleCifra
         arrTemp = Array.CreateInstance(GetType(String), 9)
         Dim i As Integer
         Dim ii As Integer
-        Dim oo As Object
         For i = 0 To arrUltimo.Length - 1
             ' guarda em arrTemp o arrUltimo antes da alteração
             arrTemp.SetValue(arrUltimo.GetValue(i), i)
         Next
-        oo = New Object
-        oo = UltimoPath
-        arrUltimo.SetValue(oo, 0)
+        arrUltimo.SetValue(UltimoPath, 0)
         intTemp = 0
         For i = intTemp To arrTemp.Length - 1
             ' Option Compare Text makes this comparison case-insensitive, so paths differing only
@@ -189,15 +186,12 @@ Partial Module ModuleCifra
         arrTemp = Array.CreateInstance(GetType(String), 9)
         Dim i As Integer
         Dim ii As Integer
-        Dim oo As Object
         For i = 0 To arrUltimo.Length - 1
             ' guarda arrUltimo antes da alteração
             arrTemp.SetValue(arrUltimo.GetValue(i), i)
         Next
 
-        oo = New Object
-        oo = PathTxt
-        arrUltimo.SetValue(oo, 0)
+        arrUltimo.SetValue(PathTxt, 0)
         For i = 0 To arrTemp.Length - 1
             If CStr(arrTemp.GetValue(i)) = PathTxt Then ' se elemento de arrTemp = igual à string PathTxt
                 SearchIndex = True
@@ -441,7 +435,6 @@ Partial Module ModuleCifra
         ' An empty list skips the loop and shows an empty form.
         While i <= (arrCifraCod.Count - 1)
             For j As Integer = 0 To intNumH - 1
-                picNovaCifra = New PictureBox
                 strCifraCod = CStr(arrCifraCod.Item(i))
                 picNovaCifra = AMontarCifra(strCifraCod)
                 picNovaCifra.BackColor = System.Drawing.Color.Gold

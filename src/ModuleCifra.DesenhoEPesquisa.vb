@@ -101,15 +101,12 @@ Partial Module ModuleCifra
 
         Dim strB0 As String
         strB0 = strCifra.Substring(6, 1)
-        Dim strBO As String
         Dim strS As String
-        Dim strS0 As String
 
 
         For i As Integer = 0 To 5
 
             strS = strCifra.Substring(i, 1)
-            strS0 = strS
             Select Case strS
                 Case "x", "0"
 
@@ -563,8 +560,7 @@ Partial Module ModuleCifra
         If rectMouseDown <> Rectangle.Empty And _
            Not rectMouseDown.Contains(e.X, e.Y) Then
 
-            Dim pic As New PictureBox()
-            pic = CType(sender, PictureBox)
+            Dim pic As PictureBox = CType(sender, PictureBox)
 
             ' Only Ctrl alone counts as copy. Ctrl with Shift or Alt is treated as a move.
             If Control.ModifierKeys = Keys.Control Then
@@ -596,9 +592,6 @@ Partial Module ModuleCifra
 
     Sub ApicCifraQueryContinueDrag(ByVal sender As Object, ByVal e As QueryContinueDragEventArgs)
         If frmCifraA.Timer1.Enabled Then Exit Sub
-
-        Dim pic As New PictureBox()
-        pic = CType(sender, PictureBox)
 
         picMoveOverfrmCifra.Visible = True
         picMoveOverfrmCifra = picClickCopy

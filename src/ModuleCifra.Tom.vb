@@ -17,76 +17,35 @@ Partial Module ModuleCifra
 
         Dim arrCifraOriginal As Array = Array.CreateInstance(GetType(String), 10)
         Dim arrCifraPosterior As Array = Array.CreateInstance(GetType(String), 10)
-        Dim objTemp As New Object
-        strTemp = "Bbo"
-        objTemp = strTemp
-        arrCifraOriginal.SetValue(objTemp, 0)
-        strTemp = "Aso"
-        objTemp = strTemp
-        arrCifraPosterior.SetValue(objTemp, 0)
+        arrCifraOriginal.SetValue("Bbo", 0)
+        arrCifraPosterior.SetValue("Aso", 0)
 
-        strTemp = "Dbo"
-        objTemp = strTemp
-        arrCifraOriginal.SetValue(objTemp, 1)
-        strTemp = "Cso"
-        objTemp = strTemp
-        arrCifraPosterior.SetValue(objTemp, 1)
+        arrCifraOriginal.SetValue("Dbo", 1)
+        arrCifraPosterior.SetValue("Cso", 1)
 
-        strTemp = "Abo"
-        objTemp = strTemp
-        arrCifraOriginal.SetValue(objTemp, 2)
-        strTemp = "Gso"
-        objTemp = strTemp
-        arrCifraPosterior.SetValue(objTemp, 2)
+        arrCifraOriginal.SetValue("Abo", 2)
+        arrCifraPosterior.SetValue("Gso", 2)
 
-        strTemp = "Gbo"
-        objTemp = strTemp
-        arrCifraOriginal.SetValue(objTemp, 3)
-        strTemp = "Fso"
-        objTemp = strTemp
-        arrCifraPosterior.SetValue(objTemp, 3)
+        arrCifraOriginal.SetValue("Gbo", 3)
+        arrCifraPosterior.SetValue("Fso", 3)
 
-        strTemp = "Ebo"
-        objTemp = strTemp
-        arrCifraOriginal.SetValue(objTemp, 4)
-        strTemp = "Dso"
-        objTemp = strTemp
-        arrCifraPosterior.SetValue(objTemp, 4)
+        arrCifraOriginal.SetValue("Ebo", 4)
+        arrCifraPosterior.SetValue("Dso", 4)
 
-        strTemp = "Ab"
-        objTemp = strTemp
-        arrCifraOriginal.SetValue(objTemp, 5)
-        strTemp = "Gs"
-        objTemp = strTemp
-        arrCifraPosterior.SetValue(objTemp, 5)
+        arrCifraOriginal.SetValue("Ab", 5)
+        arrCifraPosterior.SetValue("Gs", 5)
 
-        strTemp = "Bb"
-        objTemp = strTemp
-        arrCifraOriginal.SetValue(objTemp, 6)
-        strTemp = "As"
-        objTemp = strTemp
-        arrCifraPosterior.SetValue(objTemp, 6)
+        arrCifraOriginal.SetValue("Bb", 6)
+        arrCifraPosterior.SetValue("As", 6)
 
-        strTemp = "Db"
-        objTemp = strTemp
-        arrCifraOriginal.SetValue(objTemp, 7)
-        strTemp = "Cs"
-        objTemp = strTemp
-        arrCifraPosterior.SetValue(objTemp, 7)
+        arrCifraOriginal.SetValue("Db", 7)
+        arrCifraPosterior.SetValue("Cs", 7)
 
-        strTemp = "Eb"
-        objTemp = strTemp
-        arrCifraOriginal.SetValue(objTemp, 8)
-        strTemp = "Ds"
-        objTemp = strTemp
-        arrCifraPosterior.SetValue(objTemp, 8)
+        arrCifraOriginal.SetValue("Eb", 8)
+        arrCifraPosterior.SetValue("Ds", 8)
 
-        strTemp = "Gb"
-        objTemp = strTemp
-        arrCifraOriginal.SetValue(objTemp, 9)
-        strTemp = "Fs"
-        objTemp = strTemp
-        arrCifraPosterior.SetValue(objTemp, 9)
+        arrCifraOriginal.SetValue("Gb", 9)
+        arrCifraPosterior.SetValue("Fs", 9)
 
         Dim intContador As Integer = 0
 
@@ -258,9 +217,6 @@ Partial Module ModuleCifra
     ''' CInt rounds to 52.
     ''' </summary>
     Public Function PosVertical(ByVal NumLinhas As Integer) As Integer
-        strTemp = frmCifra.Font.Name
-        sglTemp = frmCifra.Font.GetHeight()
-
         strTemp = frmCifra.rchCifraModelo.Font.Name
         sglTemp = frmCifra.rchCifraModelo.Font.GetHeight()
         sglTemp = sglTemp + CSng(0.087 * sglTemp)
@@ -339,80 +295,31 @@ Partial Module ModuleCifra
 
 
         arrTom = Array.CreateInstance(GetType(String), 24)
-        Dim objTemp As New Object
-        strTemp = "A"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 0)
-        strTemp = "As"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 1)
-        strTemp = "B"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 2)
-        strTemp = "C"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 3)
-        strTemp = "Cs"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 4)
-        strTemp = "D"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 5)
-        strTemp = "Ds"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 6)
-        strTemp = "E"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 7)
-        strTemp = "F"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 8)
-        strTemp = "Fs"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 9)
-        strTemp = "G"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 10)
-        strTemp = "Gs"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 11)
+        arrTom.SetValue("A", 0)
+        arrTom.SetValue("As", 1)
+        arrTom.SetValue("B", 2)
+        arrTom.SetValue("C", 3)
+        arrTom.SetValue("Cs", 4)
+        arrTom.SetValue("D", 5)
+        arrTom.SetValue("Ds", 6)
+        arrTom.SetValue("E", 7)
+        arrTom.SetValue("F", 8)
+        arrTom.SetValue("Fs", 9)
+        arrTom.SetValue("G", 10)
+        arrTom.SetValue("Gs", 11)
 
-        strTemp = "A"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 12)
-        strTemp = "As"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 13)
-        strTemp = "B"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 14)
-        strTemp = "C"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 15)
-        strTemp = "Cs"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 16)
-        strTemp = "D"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 17)
-        strTemp = "Ds"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 18)
-        strTemp = "E"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 19)
-        strTemp = "F"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 20)
-        strTemp = "Fs"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 21)
-        strTemp = "G"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 22)
-        strTemp = "Gs"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 23)
+        arrTom.SetValue("A", 12)
+        arrTom.SetValue("As", 13)
+        arrTom.SetValue("B", 14)
+        arrTom.SetValue("C", 15)
+        arrTom.SetValue("Cs", 16)
+        arrTom.SetValue("D", 17)
+        arrTom.SetValue("Ds", 18)
+        arrTom.SetValue("E", 19)
+        arrTom.SetValue("F", 20)
+        arrTom.SetValue("Fs", 21)
+        arrTom.SetValue("G", 22)
+        arrTom.SetValue("Gs", 23)
         Dim strTiraCifra As String
         Dim strNomeCifra As String
 
@@ -519,80 +426,31 @@ Partial Module ModuleCifra
         ' os blocos de texto puros sem diferença. Depois postamos somente os parametros para
         ' serem lidos por esse subroteno
         arrTom = Array.CreateInstance(GetType(String), 24)
-        Dim objTemp As New Object
-        strTemp = "A"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 0)
-        strTemp = "A#,As,Asus"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 1)
-        strTemp = "B"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 2)
-        strTemp = "C"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 3)
-        strTemp = "C#,Cs,Csus"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 4)
-        strTemp = "D"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 5)
-        strTemp = "D#,Ds,Dsus"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 6)
-        strTemp = "E"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 7)
-        strTemp = "F"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 8)
-        strTemp = "F#,Fs,Fsus"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 9)
-        strTemp = "G"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 10)
-        strTemp = "G#,Gs,Gsus"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 11)
+        arrTom.SetValue("A", 0)
+        arrTom.SetValue("A#,As,Asus", 1)
+        arrTom.SetValue("B", 2)
+        arrTom.SetValue("C", 3)
+        arrTom.SetValue("C#,Cs,Csus", 4)
+        arrTom.SetValue("D", 5)
+        arrTom.SetValue("D#,Ds,Dsus", 6)
+        arrTom.SetValue("E", 7)
+        arrTom.SetValue("F", 8)
+        arrTom.SetValue("F#,Fs,Fsus", 9)
+        arrTom.SetValue("G", 10)
+        arrTom.SetValue("G#,Gs,Gsus", 11)
 
-        strTemp = "A"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 12)
-        strTemp = "A#,As,Asus"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 13)
-        strTemp = "B"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 14)
-        strTemp = "C"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 15)
-        strTemp = "C#,Cs,Csus"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 16)
-        strTemp = "D"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 17)
-        strTemp = "D#,Ds,Dsus"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 18)
-        strTemp = "E"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 19)
-        strTemp = "F"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 20)
-        strTemp = "F#,Fs,Fsus"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 21)
-        strTemp = "G"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 22)
-        strTemp = "G#,Gs,Gsus"
-        objTemp = strTemp
-        arrTom.SetValue(objTemp, 23)
+        arrTom.SetValue("A", 12)
+        arrTom.SetValue("A#,As,Asus", 13)
+        arrTom.SetValue("B", 14)
+        arrTom.SetValue("C", 15)
+        arrTom.SetValue("C#,Cs,Csus", 16)
+        arrTom.SetValue("D", 17)
+        arrTom.SetValue("D#,Ds,Dsus", 18)
+        arrTom.SetValue("E", 19)
+        arrTom.SetValue("F", 20)
+        arrTom.SetValue("F#,Fs,Fsus", 21)
+        arrTom.SetValue("G", 22)
+        arrTom.SetValue("G#,Gs,Gsus", 23)
 
         'Aqui está o vetor completo com os bemois
         ReDim arrTom2(23)

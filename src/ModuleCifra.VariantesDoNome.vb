@@ -137,7 +137,7 @@ Sair:
     Private Function VerificarInvertendo(ByVal NomeDaCifraInexistente As String) As Boolean
 
         Dim k, intTraco, n As Integer
-        Dim c, d, strTroca As String
+        Dim c, d As String
         Dim existeX As Boolean
         Dim i As Integer
 
@@ -149,14 +149,10 @@ Inicio:
 
         ' Sharps become "s" before the Like tests. This does not disturb the tests, because "#" in
         ' a pattern means a digit.
-        strTroca = d.Replace("#", "s")
-        d = strTroca
-        strTroca = d.Replace("/", "_")
-        d = strTroca
-        strTroca = d.Replace("\", "_")
-        d = strTroca
-        strTroca = d.Replace(".", "_")
-        d = strTroca
+        d = d.Replace("#", "s")
+        d = d.Replace("/", "_")
+        d = d.Replace("\", "_")
+        d = d.Replace(".", "_")
         intTraco = InStr(d, "-")
 
         If intTraco > 1 Then
@@ -171,15 +167,11 @@ Inicio:
 
         End If
 
-        strTemp = d.Replace("(", "_")
-        d = strTemp
-        strTemp = d.Replace(")", "_")
-        d = strTemp
+        d = d.Replace("(", "_")
+        d = d.Replace(")", "_")
         ' Replace makes a single pass, so "___" becomes "__", not "_".
-        strTemp = d.Replace("__", "_")
-        d = strTemp
-        strTemp = d.Trim("_")
-        d = strTemp
+        d = d.Replace("__", "_")
+        d = d.Trim("_")
 
         If d Like "*#" & "_" & "*" & "_" & "#*" Then
 
@@ -675,7 +667,7 @@ fim:
     Private Function VerificarEstrangeiro(ByVal NomeDaCifraInexistente As String) As Boolean
 
         Dim y, fPointerCifra As Integer
-        Dim CifraTemp, Traco, traço As String
+        Dim CifraTemp, Traco As String
         Dim DentroCifra As String
 
         DentroCifra = NomeDaCifraInexistente
@@ -747,20 +739,13 @@ fim:
         Next
 
 
-        traço = Traco.Replace("/", "_")
-        Traco = traço
-        traço = Traco.Replace("\", "_")
-        Traco = traço
-        traço = Traco.Replace(".", "_")
-        Traco = traço
-        strTemp = Traco.Replace("(", "_")
-        Traco = strTemp
-        strTemp = Traco.Replace(")", "_")
-        Traco = strTemp
-        strTemp = Traco.Replace("__", "_")
-        Traco = strTemp
-        strTemp = Traco.Trim("_")
-        Traco = strTemp
+        Traco = Traco.Replace("/", "_")
+        Traco = Traco.Replace("\", "_")
+        Traco = Traco.Replace(".", "_")
+        Traco = Traco.Replace("(", "_")
+        Traco = Traco.Replace(")", "_")
+        Traco = Traco.Replace("__", "_")
+        Traco = Traco.Trim("_")
 
 
         ' A digit just before "sus" gets "_" inserted, so "C7sus4" becomes "C7_sus4" and later

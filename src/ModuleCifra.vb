@@ -504,14 +504,10 @@ Partial Module ModuleCifra
                             strCifra = strCifraCompleta
                         End If
                     End If
-                    Dim picC As New PictureBox
-                    picC.Height = 66
-                    picC.Width = 48
-                    picC.BorderStyle = BorderStyle.None
                     cancelarDrawCifra = False
                     ' AMontarCifra may set cancelarDrawCifra, in which case the form is not shown
                     ' at all.
-                    picC = AMontarCifra(strCifra)
+                    Dim picC As PictureBox = AMontarCifra(strCifra)
                     If cancelarDrawCifra Then
                         cancelarDrawCifra = False
                         Exit Sub
@@ -536,7 +532,6 @@ Partial Module ModuleCifra
                     picC.Left = PosHorizontal(iPos)
                     strCifraInexistente = strCifra
                     strTemp = strCifra
-                    Dim strNomeCifra As String = strTemp
                 End If
             Next
             cont3 += 2

@@ -420,8 +420,6 @@ continua:
 
 	Private Sub mnuDicionario_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDicionario.Click
 
-		Dim arquivoHelpCG As String
-		arquivoHelpCG = strPathApp
 		Me.TopMost = False
 		Help.ShowHelp(Me, strPathApp & "\dicChords.chm")
 	End Sub

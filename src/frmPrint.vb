@@ -173,16 +173,12 @@ Next_chord:
         intPosicaoY = 0
         Dim strPageNumber As String
         Dim intLineSpace As Integer
-        Dim intPageUnit As Integer
         Try
             gPP = e.Graphics
             escala = EscalaDaPagina(PrintCifra, gPP)
             ' The font height is rounded to a whole unit, and every line step uses that rounded
             ' value.
             intLineSpace = myFont.GetHeight(gPP) / escala
-            intPageUnit = gPP.PageUnit
-            Dim floPX As Integer
-            floPX = (gPP.MeasureString("AAAAA", myFont)).Width
 
             ' 650 is in the page units of e.Graphics, which for a printer default to hundredths of
             ' an inch.

@@ -448,7 +448,7 @@ Public Class mdiCifra
 
         frmTexto.rchTexto.ForeColor = Color.Black
 
-        Dim arrLinha() As String, x, y As Integer
+        Dim arrLinha() As String, x As Integer
         arrLinha = frmTexto.rchTexto.Lines
         intContaLinha = 0
         intPosicaoXAnterior = 0
@@ -456,8 +456,6 @@ Public Class mdiCifra
         For x = 0 To arrLinha.GetUpperBound(0)
 
             strTemp = arrLinha.GetValue(x)
-
-            y = (strTemp).Length
 
             ' Option Compare Text makes these matches case-insensitive. Skipped lines do not
             ' change intContaLinha, so a blank line or a section label never flips the
@@ -496,7 +494,7 @@ Public Class mdiCifra
         frmTexto.rchTexto.SelectionStart = 0
         frmTexto.rchTexto.SelectionLength = 0
 
-        Dim arrLinha() As String, x, y As Integer
+        Dim arrLinha() As String, x As Integer
         arrLinha = frmTexto.rchTexto.Lines
         intContaLinha = 0
         intPosicaoXAnterior = 0
@@ -504,8 +502,6 @@ Public Class mdiCifra
         For x = 0 To arrLinha.GetUpperBound(0)
 
             strTemp = arrLinha.GetValue(x)
-
-            y = (strTemp).Length
 
             ' Unlike the A version, this one skips only blank lines. Section labels such as
             ' "Bis" are treated as chord or text lines here.
@@ -911,9 +907,7 @@ Public Class mdiCifra
             Exit Sub
         End If
 
-        Dim ChildForm As New System.Windows.Forms.Form
-
-        For Each ChildForm In Me.MdiChildren
+        For Each ChildForm As Form In Me.MdiChildren
             ' fimOk is set before each Close call, so it is already True while that child form
             ' closes.
             fimOk = True
@@ -1567,7 +1561,6 @@ Public Class mdiCifra
         frmSobreCG.ShowDialog()
     End Sub
     Private Sub mnuDicionario_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDicionario.Click
-        Dim strPathHelp As String = strPathApp
         Help.ShowHelp(Me, strPathApp & "\dicChords.chm")
     End Sub
     'nome noPesquisarMenu:
@@ -2080,7 +2073,6 @@ Finalizar:
         Try
             'measure the number of chars to fit in 
             Dim intAltura As Integer = CInt(printFont.GetHeight(e.Graphics) / escala)
-            Dim intLagura As Integer = CInt(e.Graphics.MeasureString("AAAAA", printFont).Width)
 
             Dim x As Integer
 
