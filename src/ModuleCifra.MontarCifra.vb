@@ -13,7 +13,7 @@ Partial Module ModuleCifra
 
         ' Each call replaces bmpCifra and gCifra, and releases the previous gCifra. The form
         ' preview and the returned box both show this same bitmap.
-        bmpCifra = New Bitmap(46, 64, Imaging.PixelFormat.Format32bppArgb)
+        bmpCifra = New Bitmap(larguraCifra, alturaCifra, Imaging.PixelFormat.Format32bppArgb)
         frmCifra.picCifra.Image = bmpCifra
         If gCifra IsNot Nothing Then gCifra.Dispose()
         gCifra = Graphics.FromImage(bmpCifra)
@@ -109,7 +109,7 @@ Partial Module ModuleCifra
             intPosicao += 1
         Loop
 
-        ' With espVertical 10 this gives 42. The fingering label sits larguraDedilhado below it.
+        ' With espVertical 12 this gives 50. The fingering label sits larguraDedilhado below it.
         yDedilhado = 4 * espVertical + 2
 
         cifraMultiple = New PictureBox
@@ -264,7 +264,7 @@ Partial Module ModuleCifra
 
         ' The bitmap is cleared before validation, so an invalid code still leaves the form
         ' preview blank.
-        bmpCifra = New Bitmap(46, 64, Imaging.PixelFormat.Format32bppArgb)
+        bmpCifra = New Bitmap(larguraCifra, alturaCifra, Imaging.PixelFormat.Format32bppArgb)
         frmCifra.picCifra.Image = bmpCifra
         If gCifra IsNot Nothing Then gCifra.Dispose()
         gCifra = Graphics.FromImage(bmpCifra)

@@ -373,10 +373,10 @@ Partial Module ModuleCifra
         'intNumR quantidade de caracteres iguais
         'intDiferencas quantidade de caracteres que não são iguais nem X
 
-        Select Case intNumR - 4
-            Case 7 - 6
+        Select Case intNumR
+            Case 5
                 Return True
-            Case 7 - 7
+            Case 4
                 If intNum <= 3 Then
                     Return True
                 End If

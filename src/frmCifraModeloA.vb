@@ -515,7 +515,7 @@ continua:
 		pic.BackColor = picCifra.BackColor
 		frmCifraA.Controls.Add(pic)
 
-		intLinhaDropOver = CInt(0)
+		intLinhaDropOver = 0
 
 		' With no lyric line tops there is nowhere to snap, so the dropped figure is discarded.
 		If arrTopFigura.Count = 0 Then
@@ -553,7 +553,7 @@ continua:
 		End If
 
 		Dim larguraLblC As Integer
-		strTemp = "A".PadRight(1, CChar("A"))
+		strTemp = "A".PadRight(1, "A"c)
 
 		' lblC holds 40 characters in a monospaced font, so its width spans 40 columns. Example:
 		' width 320 and X = 104 give column 104*40/320 = 13.
@@ -564,9 +564,9 @@ continua:
 		Else
 			leftAposica = CInt((pic.Location.X * 40) / larguraLblC)
 		End If
-		leftMoveOver = CInt(leftAposica)
+		leftMoveOver = leftAposica
 		leftAposica = PosHorizontal(leftMoveOver)
-		pic.Left = CInt(leftAposica)
+		pic.Left = leftAposica
 
 		Dim cifraDropOver As New Rectangle(pic.Location, pic.Size)
 		Dim p As New PictureBox

@@ -55,7 +55,7 @@ Public Class frmPesquisar
 
         ' Integer division gives whole pictures per row: a 292 pixel wide client and 45 pixel
         ' pictures give 292 \ 55 = 5.
-        intNumH = CInt(Me.ClientSize.Width \ (picModelo.Width + 10))
+        intNumH = Me.ClientSize.Width \ (picModelo.Width + 10)
         intPosX = 0
         intPosY = 0
 

@@ -87,7 +87,7 @@ Public Class frmPesquisarA
         Me.intAlturaFig = Me.picModelo.Height
         ' With a 336 pixel client and 48 pixel pictures, 336 \ 53 = 6 per row, placed 53 pixels
         ' apart and rows 69 pixels apart.
-        Me.intFigurasPorLinha = CInt((Me.ClientSize.Width) \ (Me.picModelo.Width + 5))
+        Me.intFigurasPorLinha = Me.ClientSize.Width \ (Me.picModelo.Width + 5)
         Me.intOrigemX = 0
         Me.intOrigemY = 0
         ' Counting from 1 wraps the row after exactly intFigurasPorLinha pictures.

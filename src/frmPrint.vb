@@ -94,7 +94,7 @@ Public Class frmPrint
 
                 strChord = CType(arrCifra.Item(inti), String)
                 MontarCifraPrint(Trim(strChord))
-                gPP.DrawImage(bmpCifra, New Rectangle(intPosicaoX, intPosicaoY, 46, 66))
+                gPP.DrawImage(bmpCifra, New Rectangle(intPosicaoX, intPosicaoY, larguraCifra, 66))
 Next_chord:
             Next
             e.HasMorePages = False
@@ -152,7 +152,7 @@ Next_chord:
 
                 strChord = CType(arrCifra.Item(inti), String)
                 MontarCifraPrint(Trim(strChord))
-                gPP.DrawImage(bmpCifra, New Rectangle(intPosicaoX, intPosicaoY, 46, 66))
+                gPP.DrawImage(bmpCifra, New Rectangle(intPosicaoX, intPosicaoY, larguraCifra, 66))
 Next_chord:
             Next
             e.HasMorePages = False
@@ -278,10 +278,10 @@ Next_chord:
                             strChordStructure = CType(arrCifra.Item(intj), String)
                             If blnPrintChordNameOnly Then
                                 MontarNomeCifraPrint(Trim(strChordStructure))
-                                gPP.DrawImage(bmpNomeCifra, New Rectangle(intPXstart, intPYChord, 46, 10))
+                                gPP.DrawImage(bmpNomeCifra, New Rectangle(intPXstart, intPYChord, larguraCifra, 10))
                             Else
                                 MontarCifraPrint(Trim(strChordStructure))
-                                gPP.DrawImage(bmpCifra, New Rectangle(intPXstart, intPYChord, 46, 66))
+                                gPP.DrawImage(bmpCifra, New Rectangle(intPXstart, intPYChord, larguraCifra, 66))
                             End If
                         End If
                     Next
@@ -359,7 +359,7 @@ Next_chord:
             strX = ""
             intPX = 0
         Else
-            strX = "A".PadRight(CType(strLetras, Integer), CType("A", Char))
+            strX = "A".PadRight(CType(strLetras, Integer), "A"c)
             intPX = gPP.MeasureString(strX, myfnt).Width
         End If
         myfnt.Dispose()
@@ -377,10 +377,10 @@ Next_chord:
         ' The previous Graphics are released; the previous diagram may still be on screen.
         If gCifra IsNot Nothing Then gCifra.Dispose()
         If gNomeCifra IsNot Nothing Then gNomeCifra.Dispose()
-        bmpCifra = New Bitmap(46, 64, Imaging.PixelFormat.Format32bppArgb)
+        bmpCifra = New Bitmap(larguraCifra, alturaCifra, Imaging.PixelFormat.Format32bppArgb)
         gCifra = Graphics.FromImage(bmpCifra)
         gCifra.Clear(Color.White)
-        bmpNomeCifra = New Bitmap(46, 10, Imaging.PixelFormat.Format32bppArgb)
+        bmpNomeCifra = New Bitmap(larguraCifra, 10, Imaging.PixelFormat.Format32bppArgb)
         gNomeCifra = Graphics.FromImage(bmpNomeCifra)
         gNomeCifra.Clear(Color.White)
 
@@ -553,7 +553,7 @@ Next_chord:
     ''' </summary>
     Public Sub MontarNomeCifraPrint(ByVal strArrCifra As String)
         If gNomeCifra IsNot Nothing Then gNomeCifra.Dispose()
-        bmpNomeCifra = New Bitmap(46, 10, Imaging.PixelFormat.Format32bppArgb)
+        bmpNomeCifra = New Bitmap(larguraCifra, 10, Imaging.PixelFormat.Format32bppArgb)
         gNomeCifra = Graphics.FromImage(bmpNomeCifra)
         gNomeCifra.Clear(Color.White)
         Dim PenPreto As New Pen(Color.Black)
