@@ -26,7 +26,7 @@ Partial Module ModuleCifra
         Dim strDedilhado As String
         Dim intNumero As Integer
         Dim txtEditor As TextBox
-        Dim txtDedilhado As String
+        Dim strTextoDedilhado As String
 
 
         ' Mid gives "" past the end, so a code shorter than 8 characters is a bad code too.
@@ -222,12 +222,12 @@ Partial Module ModuleCifra
 
 
         ' Trim drops trailing spaces from the label. For "x02220xxAm", this yields "Am".
-        txtDedilhado = strTemp.Substring(8, intTemp - 8)
+        strTextoDedilhado = strTemp.Substring(8, intTemp - 8)
         intTemp = yDedilhado + larguraDedilhado
 
         txtEditor = New TextBox
         txtEditor.BorderStyle = BorderStyle.None
-        txtEditor.Text = txtDedilhado
+        txtEditor.Text = strTextoDedilhado
         txtEditor.ReadOnly = True
         txtEditor.BackColor = Color.White
         txtEditor.Location = New Point(0, intTemp)
@@ -259,7 +259,7 @@ Partial Module ModuleCifra
         Dim strDedilhado As String
         Dim intNumero As Integer
         Dim txtEditor As TextBox
-        Dim txtDedilhado As String
+        Dim strTextoDedilhado As String
 
 
         ' The bitmap is cleared before validation, so an invalid code still leaves the form
@@ -409,14 +409,14 @@ Partial Module ModuleCifra
         intTemp = strTemp.Length
 
 
-        txtDedilhado = strTemp.Substring(8, intTemp - 8)
+        strTextoDedilhado = strTemp.Substring(8, intTemp - 8)
         ' yDedilhado is not computed in this sub. It uses whatever value the module field already
         ' holds.
         intTemp = yDedilhado + larguraDedilhado
 
         txtEditor = New TextBox
         txtEditor.BorderStyle = BorderStyle.None
-        txtEditor.Text = txtDedilhado
+        txtEditor.Text = strTextoDedilhado
         txtEditor.Location = New Point(0, intTemp)
         txtEditor.Width = bmpCifra.Width
         txtEditor.TextAlign = HorizontalAlignment.Center

@@ -431,7 +431,7 @@ Sair:
 
         Dim DentroCifra As String
         Dim strPointerCifra As String
-        Dim y, fPointerCifra, strPointerCifraLen As Integer
+        Dim y, fPointerCifra As Integer
         Dim a As String
 
         DentroCifra = strNomeCifra

@@ -1563,7 +1563,6 @@ Public Class mdiCifra
     Private Sub mnuDicionario_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDicionario.Click
         Help.ShowHelp(Me, strPathApp & "\dicChords.chm")
     End Sub
-    'nome noPesquisarMenu:
     Private Sub MenuItem32_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem32.Click
 
     End Sub
@@ -2042,7 +2041,6 @@ Finalizar:
         frmSearchCifra.Text = "Pesquisar acorde..."
         frmSearchCifra.Show()
     End Sub
-    'nome noArquiro_imprimirMenu:
     Private Sub mnuImprimir_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuImprimir.Click
 
         Try
@@ -2097,7 +2095,6 @@ Finalizar:
         printBrush.Dispose()
 
     End Sub
-    'sub nomeArquivo_visualizarImprimirMenu_click
     Private Sub mnuVisualizar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuVisualizar.Click
         'Invoke the Print preview nomeForm
         Try
