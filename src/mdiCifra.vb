@@ -541,8 +541,8 @@ Public Class mdiCifra
     ''' <summary>
     ''' Chords on one line are kept at least 6 columns apart. Example: "  E D" gives E at 2, and
     ''' D at max(4, 2 + 6) = 8. A chord that is not the first one but follows a chord in column
-    ''' 0 still goes through the zero branch. It gets at least column 6 there, because primeiraCifraDaLinha
-    ''' is already False.
+    ''' 0 still goes through the zero branch. It gets at least column 6 there, because
+    ''' primeiraCifraDaLinha is already False.
     ''' </summary>
     Private Sub AAtualizaArrayCifraPosicao()
         Dim strNomeCifra As String, intPosXtoAdicionar As Integer
